@@ -1,0 +1,175 @@
+Imports TELTANORSystem.TELTANORNetBase
+Imports TELTANORSystem.WCFServices.Wrappers.MarshallerObjects
+Imports TELTANORSystem.WCFServices.Wrappers.MarshallerObjects.AttachmentDocType
+Imports TELTANORNetRestClients.DTO.HRSPay
+Imports TELTANORNetRestClients.DTO.HRSPay.Hrrq
+Imports TELTANORSystem.WCFServices.Wrappers
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+    Implements ITerminator
+
+    Delegate Sub SetCorrectRow(ByVal hti As DataGridView.HitTestInfo)
+
+    ''' <summary>
+    ''' Marks the note, attachment and extra-data cells as blue underlined links. Attachments are
+    ''' marked only for users with HR access, and ExtraDataYesNo only where its value is "Show".
+    ''' </summary>
+    Private Sub UnderlineValues()
+        Dim intRowCounterv As Integer
+        For intRowCounterv = 0 To Me.grdHRWFQueueResults.RowCount - 1
+            Me.grdHRWFQueueResults.Rows(intRowCounterv).Cells(CHRWFAppNotes).Style.Font = New Drawing.Font("Tahoma", 8.25, FontStyle.Underline, GraphicsUnit.Point, CType(0, Byte))
+            Me.grdHRWFQueueResults.Rows(intRowCounterv).Cells(CHRWFAppNotes).Style.ForeColor = Color.Blue
+            Me.grdHRWFQueueResults.Rows(intRowCounterv).Cells(CHRWFReqNotes).Style.Font = New Drawing.Font("Tahoma", 8.25, FontStyle.Underline, GraphicsUnit.Point, CType(0, Byte))
+            Me.grdHRWFQueueResults.Rows(intRowCounterv).Cells(CHRWFReqNotes).Style.ForeColor = Color.Blue
+            If HasHRAccess = True Then
+                Me.grdHRWFQueueResults.Rows(intRowCounterv).Cells(CHRWFAttachments).Style.Font = New Drawing.Font("Tahoma", 8.25, FontStyle.Underline, GraphicsUnit.Point, CType(0, Byte))
+                Me.grdHRWFQueueResults.Rows(intRowCounterv).Cells(CHRWFAttachments).Style.ForeColor = Color.Blue
+            End If
+
+            Me.grdHRWFQueueResults.Rows(intRowCounterv).Cells(CHRWFExtraData).Style.Font = New Drawing.Font("Tahoma", 8.25, FontStyle.Underline, GraphicsUnit.Point, CType(0, Byte))
+            Me.grdHRWFQueueResults.Rows(intRowCounterv).Cells(CHRWFExtraData).Style.ForeColor = Color.Blue
+            If Me.grdHRWFQueueResults.Item(CHRWFExtraDataYesNo, intRowCounterv).Value.ToString = "Show" Then
+                Me.grdHRWFQueueResults.Rows(intRowCounterv).Cells(CHRWFExtraDataYesNo).Style.Font = New Drawing.Font("Tahoma", 8.25, FontStyle.Underline, GraphicsUnit.Point, CType(0, Byte))
+                Me.grdHRWFQueueResults.Rows(intRowCounterv).Cells(CHRWFExtraDataYesNo).Style.ForeColor = Color.Blue
+
+            End If
+        Next
+    End Sub
+
+    Private Sub btnClearFilters_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClearFilters.Click
+        ' An empty SelectedValue means no filter for that combo, so ApplyFilters then runs with
+        ' all four filters cleared.
+        Me.qcmbQueue.SelectedValue = ""
+        Me.qcmbFunction.SelectedValue = ""
+        Me.qcmbRequestor.SelectedValue = ""
+        Me.qcmbAge.SelectedValue = ""
+        ApplyFilters()
+    End Sub
+
+    Private Function ApproveHRWF() As Task(Of String)
+        DisplayStatus("")
+        QueueRowSelected(True, Me.grdHRWFQueueResults)
+        ' Positions are created from the current row only, and only when it is at the end of its
+        ' route. If creation fails, nothing in the selection is approved.
+        If Me.grdHRWFQueueResults.Item(CHRWFEndofRoute, Me.grdHRWFQueueResults.RowIndex).Value.ToString = "Y" Then
+            If CreatePositions() = False Then
+                Exit Function
+            End If
+        End If
+        ' Each pass approves the row at RowIndex, then clears its check and moves on. The first
+        ' failed call stops the loop, so rows after it stay selected and unapproved.
+        Do Until QueueRowSelected(False, Me.grdHRWFQueueResults) = False
+            _booUpdateSuccess = MakeCallForApprovalHRWF(New List(Of HrrqApprovalActionCommentsDto))
+            If Not _booUpdateSuccess Then Exit Function
+            ClearCheckForRow()
+            Me.MoveToNextInGrid()
+        Loop
+        ' Runs after the loop even though each successful approval has already refreshed the
+        ' queue.
+        RefreshQueue()
+    End Function
+
+    ''' <summary>
+    ''' Builds the approval from the grid's current row (RowIndex), so the caller must move to the
+    ''' intended row first. Returns True only when the service call reports success.
+    ''' </summary>
+    Public Function MakeCallForApprovalHRWF(lstcomments As List(Of HrrqApprovalActionCommentsDto)) As Boolean
+        Dim objQQ As New HrrqApprovalActionDto
+        objQQ.CompleteRouteFlag = "N"
+        objQQ.HRRQApprovalComments = lstcomments
+        objQQ.ManualAssignFlag = "N"
+        ' The value is a single space, not an empty string.
+        objQQ.ManualAssignmentValue = " "
+        objQQ.RequestFunction = Me.grdHRWFQueueResults.Item(CHRWFFunctionID, Me.grdHRWFQueueResults.RowIndex).Value.ToString
+        objQQ.RequestId = Me.grdHRWFQueueResults.Item(CHRWFReqNo, Me.grdHRWFQueueResults.RowIndex).Value.ToString
+        objQQ.RequestSequence = Me.grdHRWFQueueResults.Item(CHRWFSe, Me.grdHRWFQueueResults.RowIndex).Value.ToString
+        objQQ.RequestSeries = Me.grdHRWFQueueResults.Item(CHRWFSr, Me.grdHRWFQueueResults.RowIndex).Value.ToString
+        objQQ.RequestSuffix = Me.grdHRWFQueueResults.Item(CHRWFSf, Me.grdHRWFQueueResults.RowIndex).Value.ToString
+        objQQ.EmployeeId = CurrentUser.UserId
+        Dim bllSuccess As Boolean = False
+        DisplayStatus("Saving...")
+        Dim strError = ""
+        Dim hrrqResults As HrrqRoutingActionResultDto = Nothing
+        ' Route segments are the user's DiNo followed by getFullYear of the user's year.
+        Dim strRelUrl = String.Format("/HrrqAppRoute/{0}/{1}", TELTANORClass.UserDiNo, getFullYear(TELTANORClass.UserYear))
+        ' On failure strError holds the message, which replaces "Saving..." in the status bar.
+        If New TELTANORNetRestClients.WebApiSyncCalls(Of HrrqRoutingActionResultDto)().UpDateSingleRecord(Of HrrqApprovalActionDto)(strRelUrl, hrrqResults, strError,
+                                                                                                      objQQ) = True Then
+            DisplayStatus("Record approved.")
+            bllSuccess = True
+        Else
+            DisplayStatus(strError)
+        End If
+        ' Refreshing here means callers that approve several rows refresh the queue once per row.
+        If bllSuccess Then RefreshQueue()
+        Return bllSuccess
+    End Function
+
+    ''' <summary>
+    ''' Sorting re-runs the link styling so every row is formatted after the order changes.
+    ''' </summary>
+    Private Sub grdHRWFQueueResults_Sorted(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdHRWFQueueResults.Sorted
+        UnderlineValues()
+    End Sub
+
+    ''' <summary>
+    ''' Uses the current row's request number and function type, with the queue's selected year
+    ''' rather than the user's year.
+    ''' </summary>
+    Private Sub cmnuAttachments2HRWF_Click(sender As Object, e As EventArgs) Handles cmnuAttachments2HRWF.Click
+        Dim atType As AttachmentDocType
+        Try
+            Dim strDocNo As String = Me.grdHRWFQueueResults.Item(CHRWFReqNo, Me.grdHRWFQueueResults.RowIndex).Value.ToString
+            Dim strFunctionType As String = Me.grdHRWFQueueResults.Item(CHRWFFunctionType, Me.grdHRWFQueueResults.RowIndex).Value.ToString
+            Dim strLoginId As String = TELTANORClass.UserDiNo
+            Dim strYear As String = QueueSelectedHRWFYear
+            ' Each known function type code selects the attachment document type for payroll,
+            ' staffing or leave requests.
+            Select Case strFunctionType
+                Case "001001"
+                    atType = DocHRReqPayroll
+                Case "001002"
+                    atType = DocHRReqHCM
+                Case "001003"
+                    atType = DocHRReqLeave
+            End Select
+            ' The tool is launched before the attachment list is fetched for the same document.
+            AttachmentsManager.LaunchAttachmentTool(atType, strLoginId, strYear, strDocNo)
+            AttachmentsManager.GetAttachmentsList(atType, strLoginId, strYear, strDocNo)
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
+        EnableDisableMenuOptions()
+    End Sub
+
+    ''' <summary>
+    ''' Tab 0 allows only Refresh, and tab 1 turns on the PO and user menus. Any other tab leaves
+    ''' every menu as it was.
+    ''' </summary>
+    Private Sub EnableDisableMenuOptions()
+        Select Case Me.TabControl1.SelectedIndex
+            Case 0
+                mnuApprovedPOs.Enabled = False
+                mnuRefresh.Enabled = True
+                mnuAssnPO.Enabled = False
+                mnuSetAbsence.Enabled = False
+                mnuToggleYear.Enabled = False
+                mnuPOQuickView.Enabled = False
+                mnuSuperuser.Enabled = False
+                mnuRefer.Enabled = False
+                mnuCancel.Enabled = False
+            Case 1
+                mnuApprovedPOs.Enabled = True
+                mnuRefresh.Enabled = True
+                mnuAssnPO.Enabled = True
+                mnuSetAbsence.Enabled = True
+                mnuToggleYear.Enabled = True
+                mnuPOQuickView.Enabled = True
+                mnuSuperuser.Enabled = True
+        End Select
+    End Sub
+
+End Class

@@ -1,0 +1,53 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuReRoute As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuInspect As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuView As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAssnPO As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuShow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuCancel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuRepairRoute As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSuperuser As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuRefresh As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbView As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbPOQuickView As System.Windows.Forms.ToolStripButton
+    Friend WithEvents mnuPOQuickView As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbInspect As System.Windows.Forms.ToolStripButton
+    Friend WithEvents mnuSetAbsence As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbSetAbsence As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbReRoute As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbRepairRoute As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbRefer As System.Windows.Forms.ToolStripButton
+    Friend WithEvents mnuToggleYear As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuToggleYear1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuToggleYear2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents bgrMasterFiles As System.ComponentModel.BackgroundWorker
+    Friend WithEvents mnuSettings As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAccountSettings As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DefaultStartupScreenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuStartupQueue As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuStartupReqs As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuStartupPOs As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGridSettings As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPOQuickViewSettings As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SelectPDFViewerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuQSSPDFReader As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuClassicPDFReader As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbApproveWithNote As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbApprove As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbAssnPO As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbShow As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbCancel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbRefresh As System.Windows.Forms.ToolStripButton
+    Friend WithEvents mnuApprovedPOs As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents TeltanorCommandButton1 As TELTANORSystem.GUI.Controls.TELTANORCommandButton
+    Friend WithEvents TeltanorCommandButton2 As TELTANORSystem.GUI.Controls.TELTANORCommandButton
+    Friend WithEvents grdHRWFQueueResults As TELTANORSystem.GUI.Controls.TELTANORGridNET
+    Friend WithEvents ContextMenuHRWF As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cmnuApproveHRWF As System.Windows.Forms.ToolStripMenuItem
+End Class
