@@ -1,0 +1,4 @@
+Namespace TELTANORSystem
+    Public Class Placeholder
+    End Class
+End Namespace
