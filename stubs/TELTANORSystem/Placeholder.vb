@@ -1,4 +1,0 @@
-Namespace TELTANORSystem
-    Public Class Placeholder
-    End Class
-End Namespace
