@@ -53,7 +53,7 @@ Friend Class DisplayQuickView
         Dim sMessage As String = ""
         Dim request As TELTANORNetRestClients.DTO.HRSPay.HrrqRequestDto = Nothing
         ' The request number is combined with the current user's DiNo to form the resource path.
-        Dim bSuccess = New TELTANORNetRestClients.WebApiSyncCalls(Of TELTANORNetRestClients.DTO.HRSPay.HrrqRequestDto).GetSingleRecord(String.Format("/HrrqRequests/{0}/{1}", TELTANORClass.UserDiNo, strReqNo), request, sMessage)
+        Dim bSuccess = New TELTANORNetRestClients.WebApiSyncCalls(Of TELTANORNetRestClients.DTO.HRSPay.HrrqRequestDto)().GetSingleRecord(String.Format("/HrrqRequests/{0}/{1}", TELTANORClass.UserDiNo, strReqNo), request, sMessage)
         ' The preview is shown only when a record came back; otherwise the method returns without
         ' displaying anything.
         If request IsNot Nothing Then

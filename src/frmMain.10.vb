@@ -356,7 +356,7 @@ Partial Public Class frmMain
         Try
             ' Each handler is removed in its own Try, so a failure removing one does not stop the
             ' other from being removed.
-            RemoveHandler EntryPoint.GLSCB.NotifyReceiveComplete, AddressOf ProcessDatabaseReturn
+            RemoveHandler EntryPoint.GLSCB.NotifyProcessCommand, AddressOf ProcessDatabaseReturn
         Catch ex As Exception
 
         End Try

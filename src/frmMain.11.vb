@@ -245,6 +245,8 @@ Partial Public Class frmMain
                 ' repeat it.
                 _booPONumEntered = False
             End If
+            ' Approve with note (frmReqNotes): 37-536 the comment lines, 10 of 50 characters.
+            Mid(strMessage, 37, 500) = _ReqApprovalComments
 
         Catch ex As Exception
 

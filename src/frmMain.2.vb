@@ -36,7 +36,6 @@ Partial Public Class frmMain
     Private _CheckCol2 As DataGridViewCheckBoxColumn = New DataGridViewCheckBoxColumn()
 
     'HRWF ColumnNames
-    Private Const CHRWFSe As String = ("Seq")
 
 #Region "Properties"
 

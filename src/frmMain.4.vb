@@ -662,45 +662,6 @@ GetOutOfIF:
 
 
 #Region "Public Properties"
-    ''' <summary>
-    ''' Column 2 of the current row holds the requisition number. Any failure, such as no current
-    ''' cell, returns an empty string.
-    ''' </summary>
-    Public ReadOnly Property QueueSelectedReq() As String
-        Get
-            Try
-                Return grdQueueResults.GetCellValue(2, grdQueueResults.CurrentCellAddress.Y).ToString()
-            Catch ex As Exception
-                Return ""
-            End Try
-        End Get
-    End Property
-
-    ''' <summary>
-    ''' Unlike QueueSelectedReq, this has no fallback. With no current cell, the exception reaches
-    ''' the caller.
-    ''' </summary>
-    Public ReadOnly Property QueueSelectedHRWF() As String
-        Get
-            Return grdHRWFQueueResults.Item(CHRWFReqNo, grdHRWFQueueResults.CurrentCellAddress.Y).Value
-        End Get
-    End Property
-
-    Public ReadOnly Property QueueSelectedHRWFYear() As String
-        Get
-            Return grdHRWFQueueResults.Item("WorkFlowYear", grdHRWFQueueResults.CurrentCellAddress.Y).Value
-        End Get
-    End Property
-
-    ''' <summary>
-    ''' Leading zeros are stripped from _QueueCurrentYear and then spaces are trimmed. For example,
-    ''' "0025" gives "25", and "0000" gives an empty string.
-    ''' </summary>
-    Public ReadOnly Property CurrentDistrict() As String
-        Get
-            Return Me._QueueCurrentYear.TrimStart("0").Trim
-        End Get
-    End Property
 #End Region
 
 

@@ -43,9 +43,9 @@ Partial Class frmMain
         Me.Label1 = New System.Windows.Forms.Label
         Me.Label2 = New System.Windows.Forms.Label
         Me.Panel2 = New System.Windows.Forms.Panel
-        Me.QssCommandButton1 = New QSSSystem.GUI.Controls.QSSCommandButton
-        Me.QssCommandButton2 = New QSSSystem.GUI.Controls.QSSCommandButton
-        Me.grdHRWFQueueResults = New QSSSystem.GUI.Controls.QSSGridNET
+        Me.TeltanorCommandButton1 = New TELTANORSystem.GUI.Controls.TELTANORCommandButton
+        Me.TeltanorCommandButton2 = New TELTANORSystem.GUI.Controls.TELTANORCommandButton
+        Me.grdHRWFQueueResults = New TELTANORSystem.GUI.Controls.TELTANORGridNET
         Me.ContextMenuHRWF = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.cmnuApproveHRWF = New System.Windows.Forms.ToolStripMenuItem
         Me.cmnuApproveWithNoteHRWF = New System.Windows.Forms.ToolStripMenuItem
@@ -61,9 +61,9 @@ Partial Class frmMain
         Me.mnuRefreshList1HRWF = New System.Windows.Forms.ToolStripMenuItem
         Me.TabReqQueue = New System.Windows.Forms.TabPage
         Me.PanelRequisition = New System.Windows.Forms.Panel
-        Me.btnClear = New QSSSystem.GUI.Controls.QSSCommandButton
-        Me.btnSelect = New QSSSystem.GUI.Controls.QSSCommandButton
-        Me.grdQueueResults = New QSSSystem.GUI.Controls.QSSGridNET
+        Me.btnClear = New TELTANORSystem.GUI.Controls.TELTANORCommandButton
+        Me.btnSelect = New TELTANORSystem.GUI.Controls.TELTANORCommandButton
+        Me.grdQueueResults = New TELTANORSystem.GUI.Controls.TELTANORGridNET
         Me.ContextMenu2 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.cmnuApprove = New System.Windows.Forms.ToolStripMenuItem
         Me.cmnuApproveWithNote = New System.Windows.Forms.ToolStripMenuItem
@@ -422,8 +422,8 @@ Partial Class frmMain
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.Panel2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Panel2.Controls.Add(Me.QssCommandButton1)
-        Me.Panel2.Controls.Add(Me.QssCommandButton2)
+        Me.Panel2.Controls.Add(Me.TeltanorCommandButton1)
+        Me.Panel2.Controls.Add(Me.TeltanorCommandButton2)
         Me.Panel2.Controls.Add(Me.grdHRWFQueueResults)
         Me.Panel2.Location = New System.Drawing.Point(6, 108)
         Me.Panel2.Name = "Panel2"
@@ -432,41 +432,41 @@ Partial Class frmMain
         '
         'QssCommandButton1
         '
-        Me.QssCommandButton1.Anchor = System.Windows.Forms.AnchorStyles.Bottom
-        Me.QssCommandButton1.DisabledImage = Nothing
-        Me.QssCommandButton1.DisabledImageFileName = Nothing
-        Me.QssCommandButton1.EnabledImage = Nothing
-        Me.QssCommandButton1.EnabledImageFileName = Nothing
-        Me.QssCommandButton1.HighlightColor = System.Drawing.Color.Blue
-        Me.QssCommandButton1.HighlightOnMouseHover = True
-        Me.QssCommandButton1.HighlightPattern = System.Drawing.Drawing2D.DashStyle.DashDotDot
-        Me.QssCommandButton1.HighlightRectOffset = 5
-        Me.QssCommandButton1.HighlightWidth = 1.0!
-        Me.QssCommandButton1.Location = New System.Drawing.Point(507, 453)
-        Me.QssCommandButton1.Name = "QssCommandButton1"
-        Me.QssCommandButton1.Size = New System.Drawing.Size(90, 29)
-        Me.QssCommandButton1.TabIndex = 2
-        Me.QssCommandButton1.Text = "Clear All"
-        Me.QssCommandButton1.UseVisualStyleBackColor = True
+        Me.TeltanorCommandButton1.Anchor = System.Windows.Forms.AnchorStyles.Bottom
+        Me.TeltanorCommandButton1.DisabledImage = Nothing
+        Me.TeltanorCommandButton1.DisabledImageFileName = Nothing
+        Me.TeltanorCommandButton1.EnabledImage = Nothing
+        Me.TeltanorCommandButton1.EnabledImageFileName = Nothing
+        Me.TeltanorCommandButton1.HighlightColor = System.Drawing.Color.Blue
+        Me.TeltanorCommandButton1.HighlightOnMouseHover = True
+        Me.TeltanorCommandButton1.HighlightPattern = System.Drawing.Drawing2D.DashStyle.DashDotDot
+        Me.TeltanorCommandButton1.HighlightRectOffset = 5
+        Me.TeltanorCommandButton1.HighlightWidth = 1.0!
+        Me.TeltanorCommandButton1.Location = New System.Drawing.Point(507, 453)
+        Me.TeltanorCommandButton1.Name = "QssCommandButton1"
+        Me.TeltanorCommandButton1.Size = New System.Drawing.Size(90, 29)
+        Me.TeltanorCommandButton1.TabIndex = 2
+        Me.TeltanorCommandButton1.Text = "Clear All"
+        Me.TeltanorCommandButton1.UseVisualStyleBackColor = True
         '
         'QssCommandButton2
         '
-        Me.QssCommandButton2.Anchor = System.Windows.Forms.AnchorStyles.Bottom
-        Me.QssCommandButton2.DisabledImage = Nothing
-        Me.QssCommandButton2.DisabledImageFileName = Nothing
-        Me.QssCommandButton2.EnabledImage = Nothing
-        Me.QssCommandButton2.EnabledImageFileName = Nothing
-        Me.QssCommandButton2.HighlightColor = System.Drawing.Color.Blue
-        Me.QssCommandButton2.HighlightOnMouseHover = True
-        Me.QssCommandButton2.HighlightPattern = System.Drawing.Drawing2D.DashStyle.DashDotDot
-        Me.QssCommandButton2.HighlightRectOffset = 5
-        Me.QssCommandButton2.HighlightWidth = 1.0!
-        Me.QssCommandButton2.Location = New System.Drawing.Point(401, 453)
-        Me.QssCommandButton2.Name = "QssCommandButton2"
-        Me.QssCommandButton2.Size = New System.Drawing.Size(90, 29)
-        Me.QssCommandButton2.TabIndex = 1
-        Me.QssCommandButton2.Text = "Select All"
-        Me.QssCommandButton2.UseVisualStyleBackColor = True
+        Me.TeltanorCommandButton2.Anchor = System.Windows.Forms.AnchorStyles.Bottom
+        Me.TeltanorCommandButton2.DisabledImage = Nothing
+        Me.TeltanorCommandButton2.DisabledImageFileName = Nothing
+        Me.TeltanorCommandButton2.EnabledImage = Nothing
+        Me.TeltanorCommandButton2.EnabledImageFileName = Nothing
+        Me.TeltanorCommandButton2.HighlightColor = System.Drawing.Color.Blue
+        Me.TeltanorCommandButton2.HighlightOnMouseHover = True
+        Me.TeltanorCommandButton2.HighlightPattern = System.Drawing.Drawing2D.DashStyle.DashDotDot
+        Me.TeltanorCommandButton2.HighlightRectOffset = 5
+        Me.TeltanorCommandButton2.HighlightWidth = 1.0!
+        Me.TeltanorCommandButton2.Location = New System.Drawing.Point(401, 453)
+        Me.TeltanorCommandButton2.Name = "QssCommandButton2"
+        Me.TeltanorCommandButton2.Size = New System.Drawing.Size(90, 29)
+        Me.TeltanorCommandButton2.TabIndex = 1
+        Me.TeltanorCommandButton2.Text = "Select All"
+        Me.TeltanorCommandButton2.UseVisualStyleBackColor = True
         '
         'grdHRWFQueueResults
         '
@@ -490,7 +490,7 @@ Partial Class frmMain
         DataGridViewCellStyle62.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.grdHRWFQueueResults.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle62
         Me.grdHRWFQueueResults.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.grdHRWFQueueResults.ColumnType = QSSSystem.GUI.Controls.QSSGridNET.GridColumnType.Text
+        Me.grdHRWFQueueResults.ColumnType = TELTANORSystem.GUI.Controls.TELTANORGridNET.GridColumnType.Text
         Me.grdHRWFQueueResults.ContextMenuStrip = Me.ContextMenuHRWF
         DataGridViewCellStyle63.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle63.BackColor = System.Drawing.SystemColors.Window
@@ -710,7 +710,7 @@ Partial Class frmMain
         DataGridViewCellStyle66.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.grdQueueResults.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle66
         Me.grdQueueResults.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.grdQueueResults.ColumnType = QSSSystem.GUI.Controls.QSSGridNET.GridColumnType.Text
+        Me.grdQueueResults.ColumnType = TELTANORSystem.GUI.Controls.TELTANORGridNET.GridColumnType.Text
         Me.grdQueueResults.ContextMenuStrip = Me.ContextMenu2
         DataGridViewCellStyle67.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle67.BackColor = System.Drawing.SystemColors.Window

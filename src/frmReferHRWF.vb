@@ -114,7 +114,7 @@ Public Class frmReferHRWF
 
     End Sub
 
-    Private Sub tsbFirst_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tsbFirst_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbFirst.Click
 
         CType(Owner, frmMain).MoveToFirstInGrid()
         setUpStatusStrips()
@@ -123,7 +123,7 @@ Public Class frmReferHRWF
 
     End Sub
 
-    Private Sub tsbPrevious_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tsbPrevious_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbPrevious.Click
 
         CType(Owner, frmMain).MoveToPreviousInGrid()
         setUpStatusStrips()
@@ -132,7 +132,7 @@ Public Class frmReferHRWF
 
 
     End Sub
-    Private Sub tsbNext_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tsbNext_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbNext.Click
 
         CType(Owner, frmMain).MoveToNextInGrid()
         setUpStatusStrips()
@@ -140,7 +140,7 @@ Public Class frmReferHRWF
         GetHRWFRequisition()
 
     End Sub
-    Private Sub tsbLast_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tsbLast_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbLast.Click
 
         CType(Owner, frmMain).MoveToLastInGrid()
         setUpStatusStrips()
@@ -186,7 +186,7 @@ Public Class frmReferHRWF
 
     End Sub
 
-    Private Sub tsbClose_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tsbClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbClose.Click
 
         Me.Close()
 
@@ -198,7 +198,7 @@ Public Class frmReferHRWF
 
     End Sub
 
-    Private Sub tsbPrintScreen_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tsbPrintScreen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbPrintScreen.Click
 
         TELTANORFormPrinter.PrintForm(Me, True, True)
 

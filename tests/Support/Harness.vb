@@ -98,9 +98,12 @@ Public Module Harness
         Return If(field?.GetValue(f)?.ToString(), f.Text)
     End Function
 
-    ''' <summary>Closes a form and lets it finish closing.</summary>
-    Public Sub CloseForm(f As Form)
-        f.Close()
+    ''' <summary>
+    ''' Puts a main window away without closing it: its FormClosed ends the process with End, which
+    ''' would end the test run too.
+    ''' </summary>
+    Public Sub DisposeMain(f As frmMain)
+        f.Dispose()
         Pump(100)
     End Sub
 

@@ -94,7 +94,11 @@ Namespace TELTANORSystem.GUI.Controls
         End Function
 
         Public Sub SetCellValue(col As Integer, row As Integer, value As Object)
-            Me.Item(col, row).Value = value
+            Dim cell = Me.Item(col, row)
+            cell.Value = value
+            ' A cell being edited keeps its editing value, or EndEdit would write the old one back.
+            Dim editing = TryCast(cell, IDataGridViewEditingCell)
+            If editing IsNot Nothing AndAlso cell Is CurrentCell AndAlso IsCurrentCellInEditMode Then editing.EditingCellFormattedValue = value
         End Sub
 
         Public Sub AddRow()
