@@ -43,6 +43,7 @@ Public Class frmShow
                 grdData.Rows(intRow).DefaultCellStyle.BackColor = Color.LightBlue
             End If
         Next
+        grdData.ClearSelection()
 
         tslStatus.Text = If(grdData.Rows.Count = 0, "No route found.", "Requisition: " & CType(Owner, frmMain).QueueSelectedReq)
 

@@ -38,9 +38,53 @@ Namespace TELTANORSystem.TELTANORNetBase
 
     ''' <summary>Progress of a server request, raised by TELTANORSocketProxy around each request.</summary>
     Public Class MyProgressCallBack
-        Public Event StartProgress(sender As Object)
-        Public Event Progress(sender As Object, progress As Integer, MSG As String)
-        Public Event CloseProgress(sender As Object)
+        ' A handler already attached is not attached again: the status strip attaches its handlers
+        ' anew on every progress update and expects one call per event.
+        Public Delegate Sub SenderHandler(sender As Object)
+        Public Delegate Sub ProgressHandler(sender As Object, progress As Integer, MSG As String)
+        Private _start, _close As SenderHandler
+        Private _progress As ProgressHandler
+
+        Private Shared Function Attach(Of T As Class)(list As [Delegate], value As [Delegate]) As T
+            If list IsNot Nothing AndAlso Array.IndexOf(list.GetInvocationList(), value) >= 0 Then Return TryCast(list, T)
+            Return TryCast([Delegate].Combine(list, value), T)
+        End Function
+
+        Public Custom Event StartProgress As SenderHandler
+            AddHandler(value As SenderHandler)
+                _start = Attach(Of SenderHandler)(_start, value)
+            End AddHandler
+            RemoveHandler(value As SenderHandler)
+                _start = CType([Delegate].Remove(_start, value), SenderHandler)
+            End RemoveHandler
+            RaiseEvent(sender As Object)
+                If _start IsNot Nothing Then _start(sender)
+            End RaiseEvent
+        End Event
+
+        Public Custom Event Progress As ProgressHandler
+            AddHandler(value As ProgressHandler)
+                _progress = Attach(Of ProgressHandler)(_progress, value)
+            End AddHandler
+            RemoveHandler(value As ProgressHandler)
+                _progress = CType([Delegate].Remove(_progress, value), ProgressHandler)
+            End RemoveHandler
+            RaiseEvent(sender As Object, progress As Integer, MSG As String)
+                If _progress IsNot Nothing Then _progress(sender, progress, MSG)
+            End RaiseEvent
+        End Event
+
+        Public Custom Event CloseProgress As SenderHandler
+            AddHandler(value As SenderHandler)
+                _close = Attach(Of SenderHandler)(_close, value)
+            End AddHandler
+            RemoveHandler(value As SenderHandler)
+                _close = CType([Delegate].Remove(_close, value), SenderHandler)
+            End RemoveHandler
+            RaiseEvent(sender As Object)
+                If _close IsNot Nothing Then _close(sender)
+            End RaiseEvent
+        End Event
 
         Friend Sub OnStartProgress(sender As Object)
             RaiseEvent StartProgress(sender)
