@@ -156,7 +156,8 @@ Partial Public Class frmMain
                 Case "001003"
                     attachDocType = AttachmentDocType.HrActlCostAttachments
             End Select
-            AttachmentsManager.GetAttachmentsList(attachDocType, strDistrict, strYear, strReqNo)
+            Dim oData As AttachmentLookupdata = AttachmentsManager.GetAttachmentsList(attachDocType, strDistrict, strYear, strReqNo)
+            Me.grdHRWFQueueResults(CHRWFAttachments, i).Value = If(oData.Attachment_DataSet.Tables(0).Rows.Count > 0, "Yes", "No")
         Next
         _BackgroundAttReceived = True
     End Sub
@@ -473,9 +474,10 @@ Partial Public Class frmMain
                     FilterStringAge = "QueueDate < '" & Date.Today & "'"
                     _dvHRWFQueue = New DataView(_dtHRWFQueue, FilterStringAge, Nothing, DataViewRowState.CurrentRows)
                 Case "3"
-                    ' Age choices 3 to 6 read _HRQueueDateRanges entries 2 to 5. The cutoff day is
-                    ' today minus RangeTo. For example, RangeTo "30" gives
-                    ' Date.Today.AddDays(-30). A non-numeric RangeTo gives -999 days.
+                    ' Age choices 3 to 6 read _HRQueueDateRanges entries 2 to 5: queued from
+                    ' RangeFrom to RangeTo days ago, both included. For example, 8 and 30 give
+                    ' Date.Today.AddDays(-30) to Date.Today.AddDays(-8). A non-numeric RangeTo
+                    ' gives -999 days.
                     If IsNumeric(_HRQueueDateRanges(2).RangeFrom) Then
                         TodayDateCode = CInt(_HRQueueDateRanges(2).RangeFrom)
                     Else
@@ -486,7 +488,7 @@ Partial Public Class frmMain
                     Else
                         TodayDateCode = -999
                     End If
-                    FilterStringAge = "QueueDate < '" & Date.Today.AddDays(TodayDateCode) & "' AND QueueDate > '" & Date.Today.AddDays(0) & "'"
+                    FilterStringAge = "QueueDate >= '" & Date.Today.AddDays(TodayDateCode) & "' AND QueueDate <= '" & Date.Today.AddDays(-Val(_HRQueueDateRanges(2).RangeFrom)) & "'"
                     _dvHRWFQueue = New DataView(_dtHRWFQueue, FilterStringAge, Nothing, DataViewRowState.CurrentRows)
                 Case "4"
                     If IsNumeric(_HRQueueDateRanges(3).RangeFrom) Then
@@ -499,7 +501,7 @@ Partial Public Class frmMain
                     Else
                         TodayDateCode = -999
                     End If
-                    FilterStringAge = "QueueDate < '" & Date.Today.AddDays(TodayDateCode) & "' AND QueueDate > '" & Date.Today.AddDays(0) & "'"
+                    FilterStringAge = "QueueDate >= '" & Date.Today.AddDays(TodayDateCode) & "' AND QueueDate <= '" & Date.Today.AddDays(-Val(_HRQueueDateRanges(3).RangeFrom)) & "'"
                     _dvHRWFQueue = New DataView(_dtHRWFQueue, FilterStringAge, Nothing, DataViewRowState.CurrentRows)
                 Case "5"
                     If IsNumeric(_HRQueueDateRanges(4).RangeFrom) Then
@@ -512,7 +514,7 @@ Partial Public Class frmMain
                     Else
                         TodayDateCode = -999
                     End If
-                    FilterStringAge = "QueueDate < '" & Date.Today.AddDays(TodayDateCode) & "' AND QueueDate > '" & Date.Today.AddDays(0) & "'"
+                    FilterStringAge = "QueueDate >= '" & Date.Today.AddDays(TodayDateCode) & "' AND QueueDate <= '" & Date.Today.AddDays(-Val(_HRQueueDateRanges(4).RangeFrom)) & "'"
                     _dvHRWFQueue = New DataView(_dtHRWFQueue, FilterStringAge, Nothing, DataViewRowState.CurrentRows)
                 Case "6"
                     If IsNumeric(_HRQueueDateRanges(5).RangeFrom) Then
@@ -525,7 +527,7 @@ Partial Public Class frmMain
                     Else
                         TodayDateCode = -999
                     End If
-                    FilterStringAge = "QueueDate < '" & Date.Today.AddDays(TodayDateCode) & "' AND QueueDate > '" & Date.Today.AddDays(0) & "'"
+                    FilterStringAge = "QueueDate >= '" & Date.Today.AddDays(TodayDateCode) & "' AND QueueDate <= '" & Date.Today.AddDays(-Val(_HRQueueDateRanges(5).RangeFrom)) & "'"
                     _dvHRWFQueue = New DataView(_dtHRWFQueue, FilterStringAge, Nothing, DataViewRowState.CurrentRows)
 
 

@@ -64,8 +64,6 @@ Partial Public Class frmMain
             ClearCheckForRow()
             Me.MoveToNextInGrid()
         Loop
-        ' Runs after the loop even though each successful approval has already refreshed the
-        ' queue.
         RefreshQueue()
     End Function
 
@@ -100,8 +98,8 @@ Partial Public Class frmMain
         Else
             DisplayStatus(strError)
         End If
-        ' Refreshing here means callers that approve several rows refresh the queue once per row.
-        If bllSuccess Then RefreshQueue()
+        ' No refresh here: it would reload the grid and drop the other selected rows; the callers
+        ' re-read the queue once their selected rows are done.
         Return bllSuccess
     End Function
 

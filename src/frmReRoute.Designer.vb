@@ -11,9 +11,6 @@ Partial Class frmReRoute
         '
         'frmReRoute
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(459, 487)
         Me.Name = "frmReRoute"
         Me.Text = "Reroute Requisition"
         Me.ResumeLayout(False)

@@ -15,6 +15,7 @@ Imports MideNorServer
 Public Module Harness
 
     Private _server As StandInServer
+    Private ReadOnly _answers As New List(Of Windows.Forms.Timer)
     Public DataFolder As String
 
     Private Function FreePort() As Integer
@@ -27,6 +28,11 @@ Public Module Harness
 
     ''' <summary>A new server and a new user folder (unless one is given, to see settings kept between starts).</summary>
     Public Sub SignIn(user As String, Optional keepFolder As String = Nothing)
+        ' Answers an earlier test left waiting must not answer this test's dialogs.
+        For Each t In _answers
+            t.Dispose()
+        Next
+        _answers.Clear()
         _server?.Stop()
         Dim socketPort = FreePort(), httpPort = FreePort()
         _server = New StandInServer(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "seed.json"), socketPort, httpPort, "127.0.0.1")
@@ -70,6 +76,7 @@ Public Module Harness
     Public Function WhenShown(Of T As Form)(act As Action(Of T), Optional match As Func(Of T, Boolean) = Nothing) As Func(Of Boolean)
         Dim done = False
         Dim timer As New Windows.Forms.Timer With {.Interval = 50}
+        _answers.Add(timer)
         AddHandler timer.Tick, Sub()
                                    Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso (match Is Nothing OrElse match(x)))
                                    If f Is Nothing Then Return

@@ -1,0 +1,176 @@
+Imports System.Net
+Imports System.Reflection
+Imports MideNor
+Imports TELTANORSystem.TELTANORNetBase
+Imports TELTANORNetRestClients
+Imports TELTANORNetRestClients.DTO.HRSPay
+
+''' <summary>Jobs 7 to 11: the HR queue list, its filters and settings, approve, approve with note.</summary>
+Public Class HRQueueTests
+
+    Private Function Start(Optional keepFolder As String = Nothing) As frmMain
+        Dim f = StartMain("JSMITH", keepFolder)
+        f.TabControl1.SelectedTab = f.TabHRQueue
+        WaitFor(Function() Not f.bgrMasterFiles.IsBusy, "the background worker")
+        Return f
+    End Function
+
+    ''' <summary>The requests the grid shows, in request number order.</summary>
+    Private Function Listed(f As frmMain) As String
+        Return String.Join(",", f.grdHRWFQueueResults.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("ReqNo").Value)).OrderBy(Function(x) x))
+    End Function
+
+    Private Function Cell(f As frmMain, column As String, reqNo As String) As String
+        Return CStr(f.grdHRWFQueueResults.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("ReqNo").Value) = reqNo).Cells(column).Value)
+    End Function
+
+    Private Sub Tick(f As frmMain, ParamArray reqNos As String())
+        For Each r As DataGridViewRow In f.grdHRWFQueueResults.Rows
+            If reqNos.Contains(CStr(r.Cells("ReqNo").Value)) Then f.grdHRWFQueueResults.SetCellValue(0, r.Index, True)
+        Next
+        f.grdHRWFQueueResults.EndEdit()
+    End Sub
+
+    ''' <summary>Runs a toolbar action and waits for the re-read queue's background worker.</summary>
+    Private Sub Click(f As frmMain, button As ToolStripButton)
+        button.PerformClick()
+        Pump(100)
+        WaitFor(Function() Not f.bgrMasterFiles.IsBusy, "the background worker")
+    End Sub
+
+    <Fact>
+    Public Sub ListShowsRequestersAndFlagsAndRefreshReadsThemAgain()
+        Dim f = Start()
+        Assert.Equal("1001,1002,1003,1005,1006,1008", Listed(f))
+        Assert.Equal("Mary Jones", Cell(f, "RequestID", "1001"))
+        Assert.Equal("No Yes Yes", Cell(f, "AppNotes", "1001") & " " & Cell(f, "ReqNotes", "1001") & " " & Cell(f, "Attachments", "1001"))
+        Assert.Equal("Yes No No", Cell(f, "AppNotes", "1002") & " " & Cell(f, "ReqNotes", "1002") & " " & Cell(f, "Attachments", "1002"))
+        ' A note added elsewhere shows after Refresh, once the worker has run again.
+        Using web As New WebClient
+            web.Headers(HttpRequestHeader.ContentType) = "application/json"
+            web.UploadString($"http://127.0.0.1:{TELTANORClass.WebApiPort}/svc/notes/01/26/WFNP/000001008", "{""User"":""KLEE"",""Text"":""Check the years of service.""}")
+        End Using
+        Click(f, f.tsbRefresh)
+        Assert.Equal("Yes", Cell(f, "ReqNotes", "1008"))
+        Assert.Equal("Yes", Cell(f, "Attachments", "1001"))
+        DisposeMain(f)
+    End Sub
+
+    <Fact>
+    Public Sub TwoFiltersTogetherThenClearAndDisplayMode()
+        Dim f = Start()
+        f.qcmbFunction.SelectedValue = "PAYRATE"
+        Assert.Equal("1002,1005,1008", Listed(f))
+        f.qcmbQueue.SelectedValue = "HRCLERK"
+        Assert.Equal("1005,1008", Listed(f))
+        f.qcmbRequestor.SelectedValue = "Helen Ross"
+        Assert.Equal("1008", Listed(f))
+        f.btnClearFilters.PerformClick()
+        Assert.Equal("1001,1002,1003,1005,1006,1008", Listed(f))
+        f.qcmbMode.SelectedValue = "X"
+        Assert.True(f.grdHRWFQueueResults.Columns("ExtraData").Visible)
+        Assert.False(f.grdHRWFQueueResults.Columns("ExtraDataYesNo").Visible)
+        DisposeMain(f)
+    End Sub
+
+    ''' <summary>The settings dialog's range and mode are kept for the next start, where the age filter uses the range.</summary>
+    <Fact>
+    Public Sub SettingsRangeIsKeptAndFiltersByAge()
+        Dim f = Start()
+        WhenShown(Of frmHRSettings)(Sub(s)
+                                        s.qcmbDisplayAddtl.SelectedValue = "X"
+                                        s.qchkRange1.Checked = True
+                                        s.qtxtDateRange1From.Text = "2"
+                                        s.qtxtDateRange1To.Text = "5"
+                                        s.btnOK.PerformClick()
+                                    End Sub)
+        f.mnuHRQueueSettings.PerformClick()
+        ' Closing saves the settings; FormClosed would end the process, so its two steps run here.
+        GetType(Form).GetMethod("OnFormClosing", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {New FormClosingEventArgs(CloseReason.UserClosing, False)})
+        QSSXDSProxy.UpdateSettings()
+        Dim folder = DataFolder
+        DisposeMain(f)
+
+        f = Start(folder)
+        Assert.Equal("X", f.qcmbMode.SelectedValue)
+        Assert.True(f.grdHRWFQueueResults.Columns("ExtraData").Visible)
+        Assert.Contains("2 - 5 days old", f.qcmbAge.Items.Cast(Of DataRowView)().Select(Function(r) CStr(r("Desc"))))
+        f.qcmbAge.SelectedValue = "3"
+        Assert.Equal("1002,1003,1005", Listed(f))
+        DisposeMain(f)
+    End Sub
+
+    <Fact>
+    Public Sub ApproveTwoSelectedRowsInTurn()
+        Dim f = Start()
+        Tick(f, "1002", "1006")
+        Click(f, f.tsbApprove)
+        ' 1002 moved on to HRDIR, which is not JSMITH's; 1006 moved to POSCTL, which is.
+        Assert.Equal("1001,1003,1005,1006,1008", Listed(f))
+        Assert.Equal("POSCTL", Cell(f, "QueueName", "1006"))
+        DisposeMain(f)
+    End Sub
+
+    ''' <summary>At the end of its route a request needs its positions first: cancelled, nothing is approved; an existing number is refused.</summary>
+    <Fact>
+    Public Sub EndOfRouteApprovalCreatesPositions()
+        Dim f = Start()
+        Tick(f, "1003")
+        WhenShown(Of frmDAPMF)(Sub(d) d.btnCancel.PerformClick())
+        Click(f, f.tsbApprove)
+        Assert.Equal("POSCTL", Cell(f, "QueueName", "1003"))
+
+        Dim description As String = Nothing, refused As Func(Of String) = Nothing
+        WhenShown(Of frmDAPMF)(Sub(d)
+                                   description = d.txtDescription.Text
+                                   d.numPositions.Value = 2
+                                   WhenShown(Of frmEnterMultiplePositions)(Sub(p)
+                                                                               p.grdMain.SetCellValue(1, 0, "100200")
+                                                                               p.grdMain.SetCellValue(1, 1, "100310")
+                                                                               refused = WhenMessageBox()
+                                                                               p.btnOK.PerformClick()
+                                                                               p.grdMain.SetCellValue(1, 0, "100311")
+                                                                               p.btnOK.PerformClick()
+                                                                           End Sub)
+                                   d.btnOK.PerformClick()
+                               End Sub)
+        Click(f, f.tsbApprove)
+        Assert.Equal("Library technician position", description)
+        Assert.Contains("100200", refused())
+        Assert.True(GlobalServerCalls.PositionExists("01", "26", "100310"))
+        Assert.True(GlobalServerCalls.PositionExists("01", "26", "100311"))
+        Assert.Equal("1001,1002,1005,1006,1008", Listed(f))
+        DisposeMain(f)
+    End Sub
+
+    ''' <summary>Approve with Note takes a note for each selected request in turn; the lines are in the routing history.</summary>
+    <Fact>
+    Public Sub ApproveWithNoteRecordsTheCommentsInTheHistory()
+        Dim f = Start()
+        Tick(f, "1002", "1006")
+        Dim second = "The substitute rates were checked against the board approved schedule."
+        Dim shown As New List(Of String)
+        WhenShown(Of frmReqNotes)(Sub(n)
+                                      shown.Add(n.lblRequest.Text)
+                                      n.txtComments.Text = "Step 4 confirmed."
+                                      n.btnApprove.PerformClick()
+                                      shown.Add(n.lblRequest.Text)
+                                      n.txtComments.Text = second
+                                      n.btnApprove.PerformClick()
+                                  End Sub)
+        Click(f, f.tsbApproveWithNote)
+        Assert.Contains("1002", shown(0))
+        Assert.Contains("1006", shown(1))
+        Assert.Equal("Step 4 confirmed.", String.Join("|", LastComments("1002")))
+        Assert.Equal("The substitute rates were checked against the|board approved schedule.", String.Join("|", LastComments("1006")))
+        Assert.Equal("1001,1003,1005,1006,1008", Listed(f))
+        DisposeMain(f)
+    End Sub
+
+    Private Function LastComments(reqNo As String) As IEnumerable(Of String)
+        Dim history As List(Of HRRQRoutingHistoryDto) = Nothing
+        Assert.True(New WebApiSyncCalls(Of HRRQRoutingHistoryDto)().GetListOfRecords("/HrrqAppRoute/RoutingHistory/01/2026/" & reqNo, history, ""))
+        Return history.Last().HRRQRoutingHistComments.Select(Function(c) c.Comment)
+    End Function
+
+End Class
