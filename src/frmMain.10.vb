@@ -392,7 +392,7 @@ Partial Public Class frmMain
         Environment.Exit(0)
     End Sub
 
-    Private Sub tsbGridOutput_Click(sender As Object, e As EventArgs) Handles tsbGridOutput.Click
+    Private Sub tsbGridOutput_Click(sender As Object, e As EventArgs) Handles tsbGridOutput.Click, tsmGridOutput.Click
         ' Only the grid on the selected tab is exported. Any other tab does nothing.
         Select Case TabControl1.SelectedTab.Name
             Case TabReqQueue.Name

@@ -247,7 +247,7 @@ Partial Public Class frmMain
 			' Runs after every column exists, so the saved layout is reapplied over the
 			' defaults set above. Moving it earlier would let these lines override the user's
 			' saved layout.
-			LoadGridSettings(Me.grdQueueResults, True, True, False, "QueueGrid")
+			LoadGridSettings(Me.grdQueueResults, True, True, False, "grdQueueResults")
 
 		Catch ex As Exception
 

@@ -60,6 +60,17 @@ Namespace TELTANORSystem.GUI.Controls
             TextSpecFilter.Apply(ContentSpec, AllowNegativeNumbers, e)
             MyBase.OnKeyPress(e)
         End Sub
+
+        ''' <summary>Lines end with CR LF, as callers that count lines expect (Mono's text box ends them with LF alone).</summary>
+        Public Overrides Property Text As String
+            Get
+                Dim s As String = MyBase.Text
+                Return If(Multiline, s.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf), s)
+            End Get
+            Set(value As String)
+                MyBase.Text = value
+            End Set
+        End Property
     End Class
 
     ''' <summary>A grid text column whose cells edit in a TELTANORTextBoxEditingControl.</summary>

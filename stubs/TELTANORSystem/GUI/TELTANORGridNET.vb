@@ -105,6 +105,20 @@ Namespace TELTANORSystem.GUI.Controls
             Rows.Add()
         End Sub
 
+        ' Mono keeps the row of a cell in edit mode (EditOnEnter) as the current row when the bound table is
+        ' cleared, and then drops the first row added after it: the current cell is left before the rows go.
+        Protected Overrides Sub OnDataSourceChanged(e As EventArgs)
+            MyBase.OnDataSourceChanged(e)
+            Dim table = BoundTable()
+            If table IsNot Nothing Then AddHandler table.TableClearing, Sub(s, a)
+                                                                          If Not IsDisposed AndAlso BoundTable() Is table Then CurrentCell = Nothing
+                                                                      End Sub
+        End Sub
+
+        Private Function BoundTable() As DataTable
+            Return If(TryCast(DataSource, DataView)?.Table, TryCast(DataSource, DataTable))
+        End Function
+
         Public Sub ClearGrid()
             Rows.Clear()
         End Sub
@@ -114,6 +128,34 @@ Namespace TELTANORSystem.GUI.Controls
             Dim col As Integer = CurrentCellAddress.X
             If col < 0 OrElse Not Columns(col).Visible Then col = Columns.GetFirstColumn(DataGridViewElementStates.Visible).Index
             CurrentCell = Me.Item(col, row)
+        End Sub
+
+        ' Mono makes the columns of a bound grid again when its window is created: those hidden before stay hidden.
+        Protected Overrides Sub OnHandleCreated(e As EventArgs)
+            Dim hidden = Columns.Cast(Of DataGridViewColumn)().Where(Function(c) Not c.Visible).Select(Function(c) c.Name).ToList()
+            MyBase.OnHandleCreated(e)
+            For Each c As DataGridViewColumn In Columns
+                If hidden.Contains(c.Name) Then c.Visible = False
+            Next
+        End Sub
+
+        ' Mono ticks a check box on the content click that follows CellMouseClick: a box the form's own click
+        ' handler has just set (frmMain's select boxes) is not ticked back.
+        Private _boxSetByClick As Boolean
+
+        Protected Overrides Sub OnCellMouseClick(e As DataGridViewCellMouseEventArgs)
+            Dim cell = If(e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0, TryCast(Me.Item(e.ColumnIndex, e.RowIndex), DataGridViewCheckBoxCell), Nothing)
+            Dim before = cell?.Value
+            MyBase.OnCellMouseClick(e)
+            _boxSetByClick = cell IsNot Nothing AndAlso Not Equals(before, cell.Value)
+        End Sub
+
+        Protected Overrides Sub OnCellContentClick(e As DataGridViewCellEventArgs)
+            If _boxSetByClick Then
+                _boxSetByClick = False
+                Return
+            End If
+            MyBase.OnCellContentClick(e)
         End Sub
 
         Public Sub SortByColumn(col As Integer, order As SortOrder)

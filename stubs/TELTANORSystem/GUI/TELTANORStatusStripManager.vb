@@ -21,7 +21,8 @@ Namespace TELTANORSystem.TELTANORNetBase
                                      mode As TELTANORStatusStripMode, formMode As DATA_FORM_MODE)
             _form.Controls.RemoveByKey(StripName)
             DataAccessModePanel.Text = formMode.ToString()
-            Dim strip As New StatusStrip With {.Name = StripName, .Dock = DockStyle.Bottom}
+            ' A fixed height: Mono sizes an automatic strip by its items, and an empty message has none.
+            Dim strip As New StatusStrip With {.Name = StripName, .Dock = DockStyle.Bottom, .AutoSize = False, .Height = 22}
             strip.Items.AddRange(New ToolStripItem() {MessagePanel, ProgressbarPanel, DataAccessModePanel})
             _form.Controls.Add(strip)
         End Sub
@@ -54,7 +55,7 @@ Namespace TELTANORSystem.TELTANORNetBase
                     Using g As Graphics = Graphics.FromImage(bmp)
                         g.Clear(form.BackColor)
                     End Using
-                    DrawChildren(form, form, bmp)
+                    DrawChildren(form, form, bmp, New Rectangle(Point.Empty, form.ClientSize))
                     bmp.Save(fileName, ImageFormat.Png)
                 End Using
                 TELTANORStatusStripManager.ShowOnForm(form, "Form image written to " & fileName)
@@ -63,14 +64,21 @@ Namespace TELTANORSystem.TELTANORNetBase
             End Try
         End Sub
 
-        ' Each visible control is drawn at its place in the client area, back to front; Mono draws a control
-        ' without its children, so they are drawn in turn.
-        Private Shared Sub DrawChildren(form As Form, parent As Control, bmp As Bitmap)
+        ' Each visible control is drawn at its place in the client area, back to front, cut to the part of it
+        ' its parents show; Mono draws a control without its children, so they are drawn in turn.
+        Private Shared Sub DrawChildren(form As Form, parent As Control, bmp As Bitmap, clip As Rectangle)
             For i As Integer = parent.Controls.Count - 1 To 0 Step -1
                 Dim c As Control = parent.Controls(i)
                 If Not c.Visible OrElse c.Width <= 0 OrElse c.Height <= 0 Then Continue For
-                c.DrawToBitmap(bmp, New Rectangle(form.PointToClient(parent.PointToScreen(c.Location)), c.Size))
-                DrawChildren(form, c, bmp)
+                Dim place As New Rectangle(form.PointToClient(parent.PointToScreen(c.Location)), c.Size)
+                Dim shown = Rectangle.Intersect(place, clip)
+                If shown.IsEmpty Then Continue For
+                Using part As New Bitmap(c.Width, c.Height), g As Graphics = Graphics.FromImage(bmp)
+                    c.DrawToBitmap(part, New Rectangle(Point.Empty, c.Size))
+                    g.SetClip(shown)
+                    g.DrawImage(part, place)
+                End Using
+                DrawChildren(form, c, bmp, Rectangle.Intersect(shown, New Rectangle(form.PointToClient(c.PointToScreen(Point.Empty)), c.ClientSize)))
             Next
         End Sub
     End Class
