@@ -1,0 +1,234 @@
+Imports System.IO
+Imports System.Reflection
+Imports MideNor
+Imports TELTANORSystem
+
+''' <summary>Jobs 12 to 20: refer, reroute, view, request data, show, approval notes, HR notes, attachments, inspect.</summary>
+Public Class HRDetailTests
+
+    Private Function Start() As frmMain
+        Dim f = StartMain()
+        WaitFor(Function() Not f.bgrMasterFiles.IsBusy, "the background worker")
+        Return f
+    End Function
+
+    Private Function RowOf(f As frmMain, reqNo As String) As Integer
+        Dim r = f.grdHRWFQueueResults.Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(x) CStr(x.Cells("ReqNo").Value) = reqNo)
+        Return If(r Is Nothing, -1, r.Index)
+    End Function
+
+    Private Function Cell(f As frmMain, column As String, reqNo As String) As String
+        Dim i = RowOf(f, reqNo)
+        Return If(i < 0, Nothing, CStr(f.grdHRWFQueueResults.Item(column, i).Value))
+    End Function
+
+    ''' <summary>Ticks the rows' select boxes, as the user does before a toolbar action.</summary>
+    Private Sub Tick(f As frmMain, ParamArray reqNos As String())
+        For Each n In reqNos
+            f.grdHRWFQueueResults.SetCellValue(0, RowOf(f, n), True)
+        Next
+        f.grdHRWFQueueResults.EndEdit()
+    End Sub
+
+    ''' <summary>A left click on a cell of the HR grid, as the grid raises it.</summary>
+    Private Sub ClickCell(f As frmMain, column As String, reqNo As String)
+        Dim g = f.grdHRWFQueueResults
+        GetType(DataGridView).GetMethod("OnCellMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g,
+            {New DataGridViewCellMouseEventArgs(g.Columns(column).Index, RowOf(f, reqNo), 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+    End Sub
+
+    Private Function GridText(g As DataGridView) As String
+        Return String.Join("|", g.Rows.Cast(Of DataGridViewRow)().SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell)().Where(Function(c) c.Visible).Select(Function(c) CStr(c.FormattedValue))))
+    End Function
+
+    Private Function Preview() As Func(Of String)
+        Dim text As String = Nothing
+        WhenShown(Of Form)(Sub(p)
+                               text = p.Controls("txtInstaPrint").Text
+                               p.Close()
+                           End Sub, Function(p) p.Name = "frmInstaPrint")
+        Return Function() text
+    End Function
+
+    <Fact>
+    Public Sub ReferMovesThroughTheSelectedRowsAndClosesAfterTheLast()
+        Dim f = Start()
+        Tick(f, "1002", "1006")
+        Dim shown As New List(Of String)
+        Dim dialog As frmReferHRWF = Nothing
+        WhenShown(Of frmReferHRWF)(Sub(r)
+                                       dialog = r
+                                       shown.Add(f.QueueSelectedHRWF & ":" & GridText(r.grdMain))
+                                       r.tsbNext.PerformClick()
+                                       shown.Add(f.QueueSelectedHRWF & If(r.mnuNext.Enabled, "+", ""))
+                                       r.mnuFirst.PerformClick()
+                                       shown.Add(f.QueueSelectedHRWF & If(r.tsbLast.Enabled, "+", ""))
+                                       r.txtComments.Text = "Check the step."
+                                       r.tsbSave.PerformClick()
+                                       shown.Add(f.QueueSelectedHRWF & If(r.tsbPrevious.Enabled, "+", ""))
+                                       r.tsbSave.PerformClick()
+                                   End Sub)
+        f.tsbRefer.PerformClick()
+        Assert.Equal({"1002:1|HRCLERK|HR Clerk Review", "1006", "1002+", "1006"}, shown)
+        Assert.False(dialog.Visible)
+        Assert.Equal({"HRCLERK", "HRCLERK"}, {Cell(f, "QueueName", "1002"), Cell(f, "QueueName", "1006")})
+        DisposeMain(f)
+    End Sub
+
+    <Fact>
+    Public Sub ReferRefusesMoreThanTenCommentLines()
+        Dim f = Start()
+        Tick(f, "1002")
+        Dim message As Func(Of String) = Nothing, kept As String = Nothing
+        WhenShown(Of frmReferHRWF)(Sub(r)
+                                       r.txtComments.Text = "One line."
+                                       ' The key press that holds the text as it was before the keystroke.
+                                       GetType(TextBox).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(r.txtComments, {New KeyPressEventArgs(ChrW(13))})
+                                       message = WhenMessageBox()
+                                       r.txtComments.Text = String.Join(vbCrLf, Enumerable.Range(1, 11).Select(Function(i) "Line " & i))
+                                       kept = r.txtComments.Text & "/" & r.lblLinesRemaining.Text
+                                       r.Close()
+                                   End Sub)
+        f.tsbRefer.PerformClick()
+        Assert.Equal("You have exceeded the maximum available comment lines.", message())
+        Assert.Equal("One line./9 lines remaining.", kept)
+        DisposeMain(f)
+    End Sub
+
+    <Fact>
+    Public Sub ReroutedRequestsMoveAndOneSentToAnotherUsersQueueLeavesTheList()
+        Dim f = Start()
+        Tick(f, "1001", "1003")
+        Dim asked = WhenMessageBox(DialogResult.OK)
+        WhenShown(Of frmReRouteHR)(Sub(r)
+                                       For Each target In {"POSCTL", "HRDIR"}
+                                           r.grdMain.GoToRow(r.grdMain.Rows.Cast(Of DataGridViewRow)().First(Function(x) CStr(x.Cells(0).Value) = target).Index)
+                                           r.txtComments.Text = "To " & target
+                                           r.tsbSave.PerformClick()
+                                       Next
+                                   End Sub)
+        f.tsbReRoute.PerformClick()
+        Assert.Equal("Do you wish to reroute this request?", asked())
+        Assert.Equal("POSCTL", Cell(f, "QueueName", "1001"))
+        Assert.Equal(-1, RowOf(f, "1003"))
+        Assert.Equal(5, f.grdHRWFQueueResults.RowCount)
+        DisposeMain(f)
+    End Sub
+
+    <Fact>
+    Public Sub ViewShowsTheRequestsFieldsAndApplicationData()
+        Dim f = Start()
+        f.grdHRWFQueueResults.GoToRow(RowOf(f, "1001"))
+        Dim text As String = Nothing
+        WhenShown(Of frmQuickPeekGrid)(Sub(q)
+                                           text = GridText(q.grdQuickPeek)
+                                           q.Close()
+                                       End Sub)
+        f.tsbView.PerformClick()
+        Assert.Contains("Description|New math teacher position", text)
+        Assert.Contains("MOYR|12.00", text)
+        DisposeMain(f)
+    End Sub
+
+    <Fact>
+    Public Sub RequestDataShowOpensThePopupWithTheRequestData()
+        Dim f = Start()
+        Dim text As String = Nothing
+        WhenShown(Of frmQuickPeekGrid)(Sub(q)
+                                           text = GridText(q.grdQuickPeek)
+                                           q.Close()
+                                       End Sub)
+        ClickCell(f, "ExtraDataYesNo", "1001")
+        Assert.Equal("Site|010 Lincoln Elementary|FTE|1.00", text)
+        DisposeMain(f)
+    End Sub
+
+    <Fact>
+    Public Sub ShowListsTheRouteWithTheCurrentStepMarked()
+        Dim f = Start()
+        Tick(f, "1003")
+        Dim text As String = Nothing
+        WhenShown(Of frmShowHRWF)(Sub(s)
+                                      text = GridText(s.grdData)
+                                      s.Close()
+                                  End Sub)
+        f.tsbShow.PerformClick()
+        Assert.StartsWith("1|HRCLERK|John Smith|Approved|", text)
+        Assert.Contains("|2|HRMGR|John Smith|Approved|", text)
+        Assert.EndsWith("|3|POSCTL|JSMITH,HRONLY|||<-- Now", text)
+        DisposeMain(f)
+    End Sub
+
+    <Fact>
+    Public Sub AppNotesShowTheRoutingHistoryComments()
+        Dim f = Start()
+        f.grdHRWFQueueResults.GoToRow(RowOf(f, "1003"))
+        Dim text As String = Nothing
+        WhenShown(Of frmApprovalNotesHRWF)(Sub(n)
+                                               text = GridText(n.grdData)
+                                               n.Close()
+                                           End Sub)
+        ClickCell(f, "AppNotes", "1003")
+        Assert.Equal("John Smith|HRMGR|Funded from the library budget." & vbCrLf & "Create the position before approving.", text)
+        DisposeMain(f)
+    End Sub
+
+    <Fact>
+    Public Sub NotesFromTheContextMenuListTheRequestsNotes()
+        Dim f = Start()
+        f.grdHRWFQueueResults.GoToRow(RowOf(f, "1001"))
+        Dim text As String = Nothing
+        WhenShown(Of frmNotes)(Sub(n)
+                                   text = GridText(CType(n.Controls.Find("grdNotes", True)(0), DataGridView))
+                                   n.Close()
+                               End Sub)
+        f.cmnuNotes2HRWF.PerformClick()
+        Assert.Contains("Interviews are scheduled for next week.", text)
+        DisposeMain(f)
+    End Sub
+
+    <Fact>
+    Public Sub ReqNotesSaysYesAfterANoteIsAdded()
+        Dim f = Start()
+        Assert.Equal("No", Cell(f, "ReqNotes", "1008"))
+        WhenShown(Of frmNotes)(Sub(n)
+                                   n.Controls.Find("txtNote", True)(0).Text = "Checked with payroll."
+                                   CType(n.Controls.Find("btnSave", True)(0), Button).PerformClick()
+                                   CType(n.Controls.Find("btnClose", True)(0), Button).PerformClick()
+                               End Sub)
+        ClickCell(f, "ReqNotes", "1008")
+        Assert.Equal("Yes", Cell(f, "ReqNotes", "1008"))
+        DisposeMain(f)
+    End Sub
+
+    <Fact>
+    Public Sub AttachmentsAreListedAndOneOpens()
+        Dim f = Start()
+        Dim listed = Preview()
+        ClickCell(f, "Attachments", "1001")
+        Assert.Contains("Job description  (job-description-1001.txt)", listed())
+        f.grdHRWFQueueResults.GoToRow(RowOf(f, "1001"))
+        f.ContextMenuHRWF.Show(f.grdHRWFQueueResults, New Drawing.Point(5, 5))
+        f.cmnuAttachments2HRWF.DropDownItems(0).PerformClick()
+        Assert.Equal(2, f.cmnuAttachments2HRWF.DropDownItems.Count)
+        Dim opened = Preview()
+        f.cmnuAttachments2HRWF.DropDownItems(1).PerformClick()
+        f.ContextMenuHRWF.Close()
+        Assert.StartsWith("Mathematics teacher, grades 6-8.", opened())
+        Assert.True(File.Exists(Path.Combine(DataFolder, "temp", "job-description-1001.txt")))
+        DisposeMain(f)
+    End Sub
+
+    <Fact>
+    Public Sub InspectAsksTheHRRequisitionProgramForTheRequest()
+        Dim f = Start()
+        Tick(f, "1005")
+        f.tsbInspect.PerformClick()
+        Dim told = Application.OpenForms.OfType(Of Form)().FirstOrDefault(Function(x) x.Controls.Count = 1 AndAlso x.Controls(0).Text.Contains("Request 1005 (district 01, year 2026)"))
+        Assert.NotNull(told)
+        told.Close()
+        Assert.Contains(vbTab & "1005" & vbTab, File.ReadAllText(Path.Combine(DataFolder, "HRRequisitionRequests.txt")))
+        DisposeMain(f)
+    End Sub
+
+End Class
