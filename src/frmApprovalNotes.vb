@@ -58,7 +58,10 @@ Public Class frmApprovalNotes
             End If
         Next
 
-        grdData.AutoResizeRows()
+        ' Each comment line gets a line of the row (the grid's own row sizing does not count line breaks everywhere).
+        For Each r As DataGridViewRow In grdData.Rows
+            r.Height = CStr(r.Cells(3).Value).Split(CChar(vbLf)).Length * grdData.Columns(3).DefaultCellStyle.Font.Height + 8
+        Next
         tslStatus.Text = If(grdData.Rows.Count = 0, "No records found.", grdData.Rows.Count & " record(s) found.")
 
     End Sub

@@ -287,7 +287,7 @@ Public Class StandInServer
     End Sub
 
     Private Function HasReqAttachments(r As Requisition) As Boolean
-        Return _data.Attachments.Any(Function(a) (a.DocType = "REQ" AndAlso N(a.DocNo) = N(r.ReqNumber)) OrElse (a.DocType = "PO" AndAlso r.PONumber <> "" AndAlso N(a.DocNo) = N(r.PONumber)))
+        Return _data.Attachments.Any(Function(a) (a.DocType.TrimStart("*"c) = "REQ" AndAlso N(a.DocNo) = N(r.ReqNumber)) OrElse (a.DocType.TrimStart("*"c) = "PO" AndAlso r.PONumber <> "" AndAlso N(a.DocNo) = N(r.PONumber)))
     End Function
 
     ''' <summary>Comment lines of a block of 50-character lines, blank ones left out.</summary>
@@ -389,7 +389,8 @@ Public Class StandInServer
                 Return NotesOf(P(4), P(5)).Select(AddressOf NoteDto).ToList()
             Case "svc/attachments"
                 Dim kind = If(IsNumeric(P(2)), "HR", P(2).ToUpperInvariant())
-                Return _data.Attachments.Where(Function(a) a.DocType = kind AndAlso N(a.DocNo) = N(P(5))).Select(Function(a) New With {.DocType = P(2), a.Description, a.FileName,
+                ' A "*REQ" or "*PO" attachment (one of the traditional documents) keeps its own doc type.
+                Return _data.Attachments.Where(Function(a) a.DocType.TrimStart("*"c) = kind AndAlso N(a.DocNo) = N(P(5))).Select(Function(a) New With {.DocType = If(a.DocType.StartsWith("*"), a.DocType, P(2)), a.Description, a.FileName,
                                                                                                                                    .Content = Convert.ToBase64String(Encoding.UTF8.GetBytes(a.Text))}).ToList()
         End Select
         Throw New StandInError("No route " & method & " /" & String.Join("/", seg), 404)

@@ -30,8 +30,10 @@ Namespace TELTANORSystem
                 If _lines.Count = 0 Then text = HTMLText.Replace(vbCr, "").Replace(vbLf, vbCrLf)
             End If
             Using frm As New Form With {.Name = "frmInstaPrint", .Text = caption, .Width = 760, .Height = 600, .StartPosition = FormStartPosition.CenterParent}
-                frm.Controls.Add(New TextBox With {.Name = "txtInstaPrint", .Multiline = True, .ReadOnly = True, .WordWrap = False, .ScrollBars = ScrollBars.Both,
-                                                   .Dock = DockStyle.Fill, .Font = New Font(FontFamily.GenericMonospace, 9), .Text = text})
+                Dim box As New TextBox With {.Name = "txtInstaPrint", .Multiline = True, .ReadOnly = True, .WordWrap = False, .ScrollBars = ScrollBars.Both,
+                                             .Dock = DockStyle.Fill, .Font = New Font(FontFamily.GenericMonospace, 9), .Text = text}
+                frm.Controls.Add(box)
+                AddHandler frm.Shown, Sub() box.Select(0, 0)
                 frm.ShowDialog()
             End Using
         End Sub
