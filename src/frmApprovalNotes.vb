@@ -66,8 +66,4 @@ Public Class frmApprovalNotes
 
     End Sub
 
-    Private Sub tsbClose_Click(sender As Object, e As EventArgs) Handles tsbClose.Click
-        Me.Close()
-    End Sub
-
 End Class

@@ -24,8 +24,4 @@ Public Class frmApprovedPOs
 
     End Sub
 
-    Private Sub tsbClose_Click(sender As Object, e As EventArgs) Handles tsbClose.Click
-        Me.Close()
-    End Sub
-
 End Class

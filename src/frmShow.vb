@@ -49,8 +49,4 @@ Public Class frmShow
 
     End Sub
 
-    Private Sub tsbClose_Click(sender As Object, e As EventArgs) Handles tsbClose.Click
-        Me.Close()
-    End Sub
-
 End Class
