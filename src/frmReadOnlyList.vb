@@ -1,6 +1,7 @@
 ''' <summary>
-''' The shape the project's read-only lists share (frmApprovalNotes, frmApprovedPOs, frmShow): a
-''' toolbar with Close, a status line and a read-only grid.
+''' The shape the project's list forms share (frmApprovalNotes, frmApprovedPOs, frmShow, and with a
+''' button of their own frmSetAbsence and frmSuperuser): a toolbar with Close, a status line and a
+''' read-only grid.
 ''' </summary>
 Public Class frmReadOnlyList
 

@@ -65,8 +65,4 @@ Public Class frmSetAbsence
 
     End Sub
 
-    Private Sub tsbClose_Click(sender As Object, e As EventArgs) Handles tsbClose.Click
-        Me.Close()
-    End Sub
-
 End Class

@@ -71,8 +71,4 @@ Public Class frmSuperuser
 
     End Sub
 
-    Private Sub tsbClose_Click(sender As Object, e As EventArgs) Handles tsbClose.Click
-        Me.Close()
-    End Sub
-
 End Class
