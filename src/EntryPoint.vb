@@ -53,7 +53,7 @@ Public Module EntryPoint
         GLSCB = New MySocketCallBack
         GLSSCB = New MyProgressCallBack
         GLSocketProxy = New TELTANORSocketProxy(host, socketPort, GLSCB, GLSSCB)
-        GLSocketProxy.ServerDataType = If(String.IsNullOrWhiteSpace(serverDataType), "QDBI", serverDataType)
+        GLSocketProxy.ServerDataType = serverDataType
 
         ' The user's purchasing security is loaded at sign-in: frmMain's routing status reply
         ' (03/15) reads it before frmMain loads the rest of the security.

@@ -10,7 +10,6 @@ Imports TELTANORNetRestClients.DTO.HRSPay
 ''' </summary>
 Public Class frmDAPMF
 
-    Private _Mode As TELTANOREnumerations.DATA_FORM_MODE
     Private _ReqNo As String
 
     Public Sub New(ByVal mode As TELTANOREnumerations.DATA_FORM_MODE, ByVal reqNo As String)
@@ -18,7 +17,6 @@ Public Class frmDAPMF
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
 
-        _Mode = mode
         _ReqNo = reqNo
 
     End Sub

@@ -644,6 +644,7 @@ Partial Public Class frmMain
     Private Sub UpdateProgressinStatusBar(ByVal sender As Object, ByVal progress As Integer, ByVal MSG As String)
         ' CloseProgress is attached only once a progress update has arrived, so a close with no
         ' update before it is not handled here.
+        RemoveHandler EntryPoint.GLSSCB.CloseProgress, AddressOf CloseProgressInStatusBar
         AddHandler EntryPoint.GLSSCB.CloseProgress, AddressOf CloseProgressInStatusBar
         ssManager.setProgress(progress)
 

@@ -6,53 +6,13 @@ Imports TELTANORSystem
 ''' <summary>Jobs 12 to 20: refer, reroute, view, request data, show, approval notes, HR notes, attachments, inspect.</summary>
 Public Class HRDetailTests
 
-    Private Function Start() As frmMain
-        Dim f = StartMain()
-        WaitFor(Function() Not f.bgrMasterFiles.IsBusy, "the background worker")
-        Return f
-    End Function
-
-    Private Function RowOf(f As frmMain, reqNo As String) As Integer
-        Dim r = f.grdHRWFQueueResults.Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(x) CStr(x.Cells("ReqNo").Value) = reqNo)
-        Return If(r Is Nothing, -1, r.Index)
-    End Function
-
-    Private Function Cell(f As frmMain, column As String, reqNo As String) As String
-        Dim i = RowOf(f, reqNo)
-        Return If(i < 0, Nothing, CStr(f.grdHRWFQueueResults.Item(column, i).Value))
-    End Function
-
-    ''' <summary>Ticks the rows' select boxes, as the user does before a toolbar action.</summary>
-    Private Sub Tick(f As frmMain, ParamArray reqNos As String())
-        For Each n In reqNos
-            f.grdHRWFQueueResults.SetCellValue(0, RowOf(f, n), True)
-        Next
-        f.grdHRWFQueueResults.EndEdit()
-    End Sub
-
-    ''' <summary>A left click on a cell of the HR grid, as the grid raises it.</summary>
-    Private Sub ClickCell(f As frmMain, column As String, reqNo As String)
-        Dim g = f.grdHRWFQueueResults
-        GetType(DataGridView).GetMethod("OnCellMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g,
-            {New DataGridViewCellMouseEventArgs(g.Columns(column).Index, RowOf(f, reqNo), 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
-    End Sub
-
     Private Function GridText(g As DataGridView) As String
         Return String.Join("|", g.Rows.Cast(Of DataGridViewRow)().SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell)().Where(Function(c) c.Visible).Select(Function(c) CStr(c.FormattedValue))))
     End Function
 
-    Private Function Preview() As Func(Of String)
-        Dim text As String = Nothing
-        WhenShown(Of Form)(Sub(p)
-                               text = p.Controls("txtInstaPrint").Text
-                               p.Close()
-                           End Sub, Function(p) p.Name = "frmInstaPrint")
-        Return Function() text
-    End Function
-
     <Fact>
     Public Sub ReferMovesThroughTheSelectedRowsAndClosesAfterTheLast()
-        Dim f = Start()
+        Dim f = StartMain()
         Tick(f, "1002", "1006")
         Dim shown As New List(Of String)
         Dim dialog As frmReferHRWF = Nothing
@@ -77,7 +37,7 @@ Public Class HRDetailTests
 
     <Fact>
     Public Sub ReferRefusesMoreThanTenCommentLines()
-        Dim f = Start()
+        Dim f = StartMain()
         Tick(f, "1002")
         Dim message As Func(Of String) = Nothing, kept As String = Nothing
         WhenShown(Of frmReferHRWF)(Sub(r)
@@ -97,7 +57,7 @@ Public Class HRDetailTests
 
     <Fact>
     Public Sub ReroutedRequestsMoveAndOneSentToAnotherUsersQueueLeavesTheList()
-        Dim f = Start()
+        Dim f = StartMain()
         Tick(f, "1001", "1003")
         Dim asked = WhenMessageBox(DialogResult.OK)
         WhenShown(Of frmReRouteHR)(Sub(r)
@@ -110,15 +70,15 @@ Public Class HRDetailTests
         f.tsbReRoute.PerformClick()
         Assert.Equal("Do you wish to reroute this request?", asked())
         Assert.Equal("POSCTL", Cell(f, "QueueName", "1001"))
-        Assert.Equal(-1, RowOf(f, "1003"))
+        Assert.Null(Row(f, "1003"))
         Assert.Equal(5, f.grdHRWFQueueResults.RowCount)
         DisposeMain(f)
     End Sub
 
     <Fact>
     Public Sub ViewShowsTheRequestsFieldsAndApplicationData()
-        Dim f = Start()
-        f.grdHRWFQueueResults.GoToRow(RowOf(f, "1001"))
+        Dim f = StartMain()
+        f.grdHRWFQueueResults.GoToRow(Row(f, "1001").Index)
         Dim text As String = Nothing
         WhenShown(Of frmQuickPeekGrid)(Sub(q)
                                            text = GridText(q.grdQuickPeek)
@@ -132,7 +92,7 @@ Public Class HRDetailTests
 
     <Fact>
     Public Sub RequestDataShowOpensThePopupWithTheRequestData()
-        Dim f = Start()
+        Dim f = StartMain()
         Dim text As String = Nothing
         WhenShown(Of frmQuickPeekGrid)(Sub(q)
                                            text = GridText(q.grdQuickPeek)
@@ -145,7 +105,7 @@ Public Class HRDetailTests
 
     <Fact>
     Public Sub ShowListsTheRouteWithTheCurrentStepMarked()
-        Dim f = Start()
+        Dim f = StartMain()
         Tick(f, "1003")
         Dim text As String = Nothing
         WhenShown(Of frmShowHRWF)(Sub(s)
@@ -161,8 +121,8 @@ Public Class HRDetailTests
 
     <Fact>
     Public Sub AppNotesShowTheRoutingHistoryComments()
-        Dim f = Start()
-        f.grdHRWFQueueResults.GoToRow(RowOf(f, "1003"))
+        Dim f = StartMain()
+        f.grdHRWFQueueResults.GoToRow(Row(f, "1003").Index)
         Dim text As String = Nothing
         WhenShown(Of frmApprovalNotesHRWF)(Sub(n)
                                                text = GridText(n.grdData)
@@ -175,8 +135,8 @@ Public Class HRDetailTests
 
     <Fact>
     Public Sub NotesFromTheContextMenuListTheRequestsNotes()
-        Dim f = Start()
-        f.grdHRWFQueueResults.GoToRow(RowOf(f, "1001"))
+        Dim f = StartMain()
+        f.grdHRWFQueueResults.GoToRow(Row(f, "1001").Index)
         Dim text As String = Nothing
         WhenShown(Of frmNotes)(Sub(n)
                                    text = GridText(CType(n.Controls.Find("grdNotes", True)(0), DataGridView))
@@ -189,7 +149,7 @@ Public Class HRDetailTests
 
     <Fact>
     Public Sub ReqNotesSaysYesAfterANoteIsAdded()
-        Dim f = Start()
+        Dim f = StartMain()
         Assert.Equal("No", Cell(f, "ReqNotes", "1008"))
         WhenShown(Of frmNotes)(Sub(n)
                                    n.Controls.Find("txtNote", True)(0).Text = "Checked with payroll."
@@ -203,25 +163,25 @@ Public Class HRDetailTests
 
     <Fact>
     Public Sub AttachmentsAreListedAndOneOpens()
-        Dim f = Start()
+        Dim f = StartMain()
         Dim listed = Preview()
         ClickCell(f, "Attachments", "1001")
-        Assert.Contains("Job description  (job-description-1001.txt)", listed())
-        f.grdHRWFQueueResults.GoToRow(RowOf(f, "1001"))
+        Assert.Contains("Job description  (job-description-1001.txt)", listed()(1))
+        f.grdHRWFQueueResults.GoToRow(Row(f, "1001").Index)
         f.ContextMenuHRWF.Show(f.grdHRWFQueueResults, New Drawing.Point(5, 5))
         f.cmnuAttachments2HRWF.DropDownItems(0).PerformClick()
         Assert.Equal(2, f.cmnuAttachments2HRWF.DropDownItems.Count)
         Dim opened = Preview()
         f.cmnuAttachments2HRWF.DropDownItems(1).PerformClick()
         f.ContextMenuHRWF.Close()
-        Assert.StartsWith("Mathematics teacher, grades 6-8.", opened())
+        Assert.StartsWith("Mathematics teacher, grades 6-8.", opened()(1))
         Assert.True(File.Exists(Path.Combine(DataFolder, "temp", "job-description-1001.txt")))
         DisposeMain(f)
     End Sub
 
     <Fact>
     Public Sub InspectAsksTheHRRequisitionProgramForTheRequest()
-        Dim f = Start()
+        Dim f = StartMain()
         Tick(f, "1005")
         f.tsbInspect.PerformClick()
         Dim told = Application.OpenForms.OfType(Of Form)().FirstOrDefault(Function(x) x.Controls.Count = 1 AndAlso x.Controls(0).Text.Contains("Request 1005 (district 01, year 2026)"))

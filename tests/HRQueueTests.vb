@@ -8,28 +8,10 @@ Imports TELTANORNetRestClients.DTO.HRSPay
 ''' <summary>Jobs 7 to 11: the HR queue list, its filters and settings, approve, approve with note.</summary>
 Public Class HRQueueTests
 
-    Private Function Start(Optional keepFolder As String = Nothing) As frmMain
-        Dim f = StartMain("JSMITH", keepFolder)
-        f.TabControl1.SelectedTab = f.TabHRQueue
-        WaitFor(Function() Not f.bgrMasterFiles.IsBusy, "the background worker")
-        Return f
-    End Function
-
     ''' <summary>The requests the grid shows, in request number order.</summary>
     Private Function Listed(f As frmMain) As String
         Return String.Join(",", f.grdHRWFQueueResults.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("ReqNo").Value)).OrderBy(Function(x) x))
     End Function
-
-    Private Function Cell(f As frmMain, column As String, reqNo As String) As String
-        Return CStr(f.grdHRWFQueueResults.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("ReqNo").Value) = reqNo).Cells(column).Value)
-    End Function
-
-    Private Sub Tick(f As frmMain, ParamArray reqNos As String())
-        For Each r As DataGridViewRow In f.grdHRWFQueueResults.Rows
-            If reqNos.Contains(CStr(r.Cells("ReqNo").Value)) Then f.grdHRWFQueueResults.SetCellValue(0, r.Index, True)
-        Next
-        f.grdHRWFQueueResults.EndEdit()
-    End Sub
 
     ''' <summary>Runs a toolbar action and waits for the re-read queue's background worker.</summary>
     Private Sub Click(f As frmMain, button As ToolStripButton)
@@ -40,7 +22,7 @@ Public Class HRQueueTests
 
     <Fact>
     Public Sub ListShowsRequestersAndFlagsAndRefreshReadsThemAgain()
-        Dim f = Start()
+        Dim f = StartMain()
         Assert.Equal("1001,1002,1003,1005,1006,1008", Listed(f))
         Assert.Equal("Mary Jones", Cell(f, "RequestID", "1001"))
         Assert.Equal("No Yes Yes", Cell(f, "AppNotes", "1001") & " " & Cell(f, "ReqNotes", "1001") & " " & Cell(f, "Attachments", "1001"))
@@ -58,7 +40,7 @@ Public Class HRQueueTests
 
     <Fact>
     Public Sub TwoFiltersTogetherThenClearAndDisplayMode()
-        Dim f = Start()
+        Dim f = StartMain()
         f.qcmbFunction.SelectedValue = "PAYRATE"
         Assert.Equal("1002,1005,1008", Listed(f))
         f.qcmbQueue.SelectedValue = "HRCLERK"
@@ -76,7 +58,7 @@ Public Class HRQueueTests
     ''' <summary>The settings dialog's range and mode are kept for the next start, where the age filter uses the range.</summary>
     <Fact>
     Public Sub SettingsRangeIsKeptAndFiltersByAge()
-        Dim f = Start()
+        Dim f = StartMain()
         WhenShown(Of frmHRSettings)(Sub(s)
                                         s.qcmbDisplayAddtl.SelectedValue = "X"
                                         s.qchkRange1.Checked = True
@@ -91,7 +73,7 @@ Public Class HRQueueTests
         Dim folder = DataFolder
         DisposeMain(f)
 
-        f = Start(folder)
+        f = StartMain("JSMITH", folder)
         Assert.Equal("X", f.qcmbMode.SelectedValue)
         Assert.True(f.grdHRWFQueueResults.Columns("ExtraData").Visible)
         Assert.Contains("2 - 5 days old", f.qcmbAge.Items.Cast(Of DataRowView)().Select(Function(r) CStr(r("Desc"))))
@@ -102,7 +84,7 @@ Public Class HRQueueTests
 
     <Fact>
     Public Sub ApproveTwoSelectedRowsInTurn()
-        Dim f = Start()
+        Dim f = StartMain()
         Tick(f, "1002", "1006")
         Click(f, f.tsbApprove)
         ' 1002 moved on to HRDIR, which is not JSMITH's; 1006 moved to POSCTL, which is.
@@ -114,7 +96,7 @@ Public Class HRQueueTests
     ''' <summary>At the end of its route a request needs its positions first: cancelled, nothing is approved; an existing number is refused.</summary>
     <Fact>
     Public Sub EndOfRouteApprovalCreatesPositions()
-        Dim f = Start()
+        Dim f = StartMain()
         Tick(f, "1003")
         WhenShown(Of frmDAPMF)(Sub(d) d.btnCancel.PerformClick())
         Click(f, f.tsbApprove)
@@ -146,7 +128,7 @@ Public Class HRQueueTests
     ''' <summary>Approve with Note takes a note for each selected request in turn; the lines are in the routing history.</summary>
     <Fact>
     Public Sub ApproveWithNoteRecordsTheCommentsInTheHistory()
-        Dim f = Start()
+        Dim f = StartMain()
         Tick(f, "1002", "1006")
         Dim second = "The substitute rates were checked against the board approved schedule."
         Dim shown As New List(Of String)

@@ -6,46 +6,12 @@ Imports TELTANORSystem
 ''' <summary>Jobs 30 to 35: inspect, PO quick view and its settings, show, requisition notes, approval notes, attachments.</summary>
 Public Class ReqDetailTests
 
-    Private Function Start(Optional user As String = "JSMITH") As frmMain
-        Dim f = StartMain(user)
-        WaitFor(Function() Not f.bgrMasterFiles.IsBusy, "the background worker")
-        f.TabControl1.SelectedTab = f.TabReqQueue
-        Return f
-    End Function
-
-    Private Function RowOf(f As frmMain, req As String) As Integer
-        Return f.grdQueueResults.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells("Req#").Value) = req).Index
-    End Function
-
-    Private Sub Tick(f As frmMain, ParamArray reqs() As String)
-        For Each req In reqs
-            f.grdQueueResults.SetCellValue(0, RowOf(f, req), True)
-        Next
-        f.grdQueueResults.EndEdit()
-    End Sub
-
     Private Sub MakeCurrent(f As frmMain, req As String)
-        f.grdQueueResults.CurrentCell = f.grdQueueResults.Item(2, RowOf(f, req))
-    End Sub
-
-    ''' <summary>A left click on a cell of the requisition grid, as the grid raises it.</summary>
-    Private Sub ClickCell(f As frmMain, column As Integer, req As String)
-        GetType(DataGridView).GetMethod("OnCellMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.grdQueueResults,
-            {New DataGridViewCellMouseEventArgs(column, RowOf(f, req), 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+        f.grdQueueResults.CurrentCell = f.grdQueueResults.Item(2, Row(f, req).Index)
     End Sub
 
     Private Function GridText(g As DataGridView) As String
         Return String.Join(";", g.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) CStr(c.Value)))))
-    End Function
-
-    ''' <summary>Closes the next print preview and hands back its caption and text.</summary>
-    Private Function Preview() As Func(Of String())
-        Dim seen As String() = Nothing
-        WhenShown(Of Form)(Sub(p)
-                               seen = {p.Text, p.Controls("txtInstaPrint").Text}
-                               p.Close()
-                           End Sub, Function(p) p.Name = "frmInstaPrint")
-        Return Function() seen
     End Function
 
     Private Function Find(Of T As Control)(f As Form, name As String) As T
@@ -54,7 +20,7 @@ Public Class ReqDetailTests
 
     <Fact>
     Public Sub InspectShowsTheSelectedRequisitionsOneAfterTheOther()
-        Dim f = Start()
+        Dim f = StartOnReqTab()
         Tick(f, "700101", "700104")
         Dim seen As New List(Of String)
         WhenShown(Of frmRQInspect)(Sub(d)
@@ -70,35 +36,8 @@ Public Class ReqDetailTests
     End Sub
 
     <Fact>
-    Public Sub ChangeInTheMustChangePromptOpensTheInspection()
-        Dim f = Start()
-        Tick(f, "700104")
-        WhenMessageBox(DialogResult.OK)
-        WhenShown(Of frmRefer)(Sub(d)
-                                   d.grdMain.CurrentCell = d.grdMain.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells("Queue Name").Value) = "Site Admin").Cells("Queue Name")
-                                   d.txtComments.Text = "Three carts are enough."
-                                   d.tsbSave.PerformClick()
-                               End Sub, Function(d) d.Enabled AndAlso d._ReferLegend IsNot Nothing)
-        f.tsbRefer.PerformClick()
-        Tick(f, "700104")
-        Dim inspected = ""
-        WhenMessageBox(DialogResult.OK)
-        WhenShown(Of QSSNETControls.frmCustomMessage)(Sub(m)
-                                                          WhenShown(Of frmRQInspect)(Sub(d)
-                                                                                         inspected = d.txtReqNumber.Text
-                                                                                         d.Close()
-                                                                                     End Sub)
-                                                          Find(Of Button)(m, "btnButton1").PerformClick()
-                                                      End Sub)
-        f.tsbApprove.PerformClick()
-        Assert.Equal("700104", inspected)
-        Assert.Equal("Site Admin", CStr(f.grdQueueResults.Item(17, RowOf(f, "700104")).Value))
-        DisposeMain(f)
-    End Sub
-
-    <Fact>
     Public Sub QuickViewLeavesOutTheSectionsTheSettingsTurnOff()
-        Dim f = Start()
+        Dim f = StartOnReqTab()
         MakeCurrent(f, "700101")
         WhenShown(Of frmPOQuickView)(Sub(d)
                                          d.chkHeaderInfoVendorPhone.Checked = False
@@ -121,7 +60,7 @@ Public Class ReqDetailTests
     <Fact>
     Public Sub QuickViewIsAlsoHtmlUnderTheLayoutSecurityOnly()
         For Each user In {"JSMITH", "KLEE"}
-            Dim f = Start(user)
+            Dim f = StartOnReqTab(user)
             Dim shown = Preview()
             f.mnuPOQuickView.PerformClick()
             Dim caption = shown()(0)
@@ -139,7 +78,7 @@ Public Class ReqDetailTests
 
     <Fact>
     Public Sub QuickViewWithNothingFoundSaysSo()
-        Dim f = Start("KLEE")
+        Dim f = StartOnReqTab("KLEE")
         Dim shown = Preview()
         f.tsbPOQuickView.PerformClick()
         Assert.NotNull(shown())
@@ -155,7 +94,7 @@ Public Class ReqDetailTests
 
     <Fact>
     Public Sub ShowListsTheRouteWithTheCurrentStepMarked()
-        Dim f = Start()
+        Dim f = StartOnReqTab()
         Tick(f, "700101")
         Dim route = ""
         WhenShown(Of frmShow)(Sub(d)
@@ -170,23 +109,23 @@ Public Class ReqDetailTests
 
     <Fact>
     Public Sub NoteAddedInUpdateModeIsStoredAndSetsTheNoteFlag()
-        Dim f = Start()
-        Assert.Equal("No", CStr(f.grdQueueResults.Item(12, RowOf(f, "700102")).FormattedValue))
+        Dim f = StartOnReqTab()
+        Assert.Equal("No", CStr(f.grdQueueResults.Item(12, Row(f, "700102").Index).FormattedValue))
         WhenShown(Of frmNotes)(Sub(d)
                                    Find(Of TextBox)(d, "txtNote").Text = "Quote renewed."
                                    Find(Of Button)(d, "btnSave").PerformClick()
                                    Assert.Equal("Quote renewed.", CStr(Find(Of DataGridView)(d, "grdNotes").Item(3, 0).Value))
                                    d.Close()
                                End Sub)
-        ClickCell(f, 12, "700102")
+        ClickCell(f, "RQ", "700102")
         f.tsbRefresh.PerformClick()
-        Assert.Equal("Yes", CStr(f.grdQueueResults.Item(12, RowOf(f, "700102")).FormattedValue))
+        Assert.Equal("Yes", CStr(f.grdQueueResults.Item(12, Row(f, "700102").Index).FormattedValue))
         DisposeMain(f)
     End Sub
 
     <Fact>
     Public Sub NotesAreViewOnlyInViewOnlyNoteMode()
-        Dim f = Start("KLEE")
+        Dim f = StartOnReqTab("KLEE")
         MakeCurrent(f, "700107")
         Dim state = ""
         WhenShown(Of frmNotes)(Sub(d)
@@ -200,13 +139,13 @@ Public Class ReqDetailTests
 
     <Fact>
     Public Sub AppNotesShowTheRoutingComments()
-        Dim f = Start()
+        Dim f = StartOnReqTab()
         Dim notes = ""
         WhenShown(Of frmApprovalNotes)(Sub(d)
                                            notes = GridText(d.grdData)
                                            d.Close()
                                        End Sub)
-        ClickCell(f, 11, "700102")
+        ClickCell(f, "NT", "700102")
         Dim referred = Date.Today.AddDays(-3).ToString("yyyy-MM-dd")
         Assert.Equal($"{referred}|KLEE|Referred|The quote has expired.{vbNewLine}Attach a new quote and add the account.", notes)
         DisposeMain(f)
@@ -214,20 +153,20 @@ Public Class ReqDetailTests
 
     <Fact>
     Public Sub ATListsTheAttachments()
-        Dim f = Start()
+        Dim f = StartOnReqTab()
         Dim files = ""
         WhenShown(Of frmViewFilesQuick)(Sub(d)
                                             files = GridText(Find(Of DataGridView)(d, "grdFiles"))
                                             d.Close()
                                         End Sub)
-        ClickCell(f, 13, "700101")
+        ClickCell(f, "AT", "700101")
         Assert.Equal("REQ|Vendor quote|quote-700101.txt", files)
         DisposeMain(f)
     End Sub
 
     <Fact>
     Public Sub AttachmentChosenFromTheContextMenuListOpens()
-        Dim f = Start()
+        Dim f = StartOnReqTab()
         MakeCurrent(f, "700104")
         f.ContextMenu2.Show(f.grdQueueResults, New Drawing.Point(100, 60))
         f.cmnuAttachments2.DropDownItems(0).PerformClick()

@@ -14,27 +14,9 @@ Public Class ReqQueueTests
         _SetPONumber = ""
     End Sub
 
-    Private Function Start() As frmMain
-        Dim f = StartMain()
-        WaitFor(Function() Not f.bgrMasterFiles.IsBusy, "the background worker")
-        f.TabControl1.SelectedTab = f.TabReqQueue
-        Return f
-    End Function
-
     Private Function Reqs(f As frmMain, Optional col As Integer = 2) As String()
         Return f.grdQueueResults.Rows.Cast(Of DataGridViewRow)().Select(Function(r) Convert.ToString(r.Cells(col).Value)).ToArray()
     End Function
-
-    Private Function Row(f As frmMain, req As String) As DataGridViewRow
-        Return f.grdQueueResults.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells(2).Value) = req)
-    End Function
-
-    Private Sub Tick(f As frmMain, ParamArray reqs() As String)
-        For Each req In reqs
-            f.grdQueueResults.SetCellValue(0, Row(f, req).Index, True)
-        Next
-        f.grdQueueResults.EndEdit()
-    End Sub
 
     Private Function Ticked(f As frmMain) As String()
         Return f.grdQueueResults.Rows.Cast(Of DataGridViewRow)().Where(Function(r) CBool(r.Cells(0).Value)).Select(Function(r) CStr(r.Cells(2).Value)).ToArray()
@@ -71,7 +53,7 @@ Public Class ReqQueueTests
 
     <Fact>
     Public Sub ListShowsTheQueueNamesTheFlagsAndTheMustChangeNote()
-        Dim f = Start()
+        Dim f = StartOnReqTab()
         Assert.Equal({"700101", "700102", "700103", "700104", "700105"}, Reqs(f))
         Assert.Equal({"Site Admin", "Site Admin", "Site Admin", "Purchasing", "Purchasing"}, Reqs(f, 17))
         Assert.Equal({"Yes", "Yes", "Yes"}, {11, 12, 13}.Select(Function(c) CStr(Row(f, "700101").Cells(c).Value)))
@@ -82,7 +64,7 @@ Public Class ReqQueueTests
 
     <Fact>
     Public Sub SelectAllTicksEveryRowAndClearAllNone()
-        Dim f = Start()
+        Dim f = StartOnReqTab()
         f.btnSelect.PerformClick()
         Assert.Equal(Reqs(f), Ticked(f))
         f.btnClear.PerformClick()
@@ -92,7 +74,7 @@ Public Class ReqQueueTests
 
     <Fact>
     Public Sub ApproveAsksTheWarningThenMovesTheRequisitionOn()
-        Dim f = Start()
+        Dim f = StartOnReqTab()
         Tick(f, "700101")
         Dim asked = Answer(Warning)
         f.tsbApprove.PerformClick()
@@ -103,7 +85,7 @@ Public Class ReqQueueTests
 
     <Fact>
     Public Sub ApproveWithNoteSendsEachSelectedRowsNoteInTurn()
-        Dim f = Start()
+        Dim f = StartOnReqTab()
         Tick(f, "700101", "700103")
         Answer(Warning)
         Dim seen As New List(Of String)
@@ -127,7 +109,7 @@ Public Class ReqQueueTests
 
     <Fact>
     Public Sub AssignPOInlineAssignsTheNextPONumber()
-        Dim f = Start()
+        Dim f = StartOnReqTab()
         Tick(f, "700104")
         Answer(Warning)
         f.tsbAssnPO.PerformClick()
@@ -138,7 +120,7 @@ Public Class ReqQueueTests
 
     <Fact>
     Public Sub AssignPOInTheDialogTakesEachSelectedRowInTurn()
-        Dim f = Start()
+        Dim f = StartOnReqTab()
         frmMain._UsersecRQRQMG.CommentsControlFlag = ""
         Tick(f, "700104", "700105")
         Answer(Warning)
@@ -161,7 +143,7 @@ Public Class ReqQueueTests
 
     <Fact>
     Public Sub ApprovedPOsListsThePOGivenAutomaticallyAtTheEndOfTheRoute()
-        Dim f = Start()
+        Dim f = StartOnReqTab()
         Tick(f, "700104")
         Answer(Warning)
         f.tsbApprove.PerformClick()
@@ -179,7 +161,7 @@ Public Class ReqQueueTests
 
     <Fact>
     Public Sub ApprovalWithoutAnAutomaticPOAsksForTheNumber()
-        Dim f = Start()
+        Dim f = StartOnReqTab()
         Tick(f, "700105")
         Answer(Warning)
         Dim refused = Answer("The PO number must be six digits.")
@@ -199,7 +181,7 @@ Public Class ReqQueueTests
 
     <Fact>
     Public Sub CancelInThePONumberDialogApprovesNothing()
-        Dim f = Start()
+        Dim f = StartOnReqTab()
         Tick(f, "700105")
         Answer(Warning)
         Dim asked = WhenShown(Of frmPONumber)(Sub(d) d.btnCancel.PerformClick())
@@ -216,7 +198,7 @@ Public Class ReqQueueTests
 
     <Fact>
     Public Sub WithoutAccountsIsRefusedUnlessTheImpliedUserQueueLeadsTheLegend()
-        Dim f = Start()
+        Dim f = StartOnReqTab()
         frmMain._UsersecRQRQMG.MustChangeOnRefer = False
         Tick(f, "700102")
         Answer(Warning)
@@ -234,7 +216,7 @@ Public Class ReqQueueTests
 
     <Fact>
     Public Sub MustChangePromptCancelsOrOpensTheInspectionOrApprovesWithANote()
-        Dim f = Start()
+        Dim f = StartOnReqTab()
         WorkQueue(f, "Implied User")
         Dim approve = Sub(button As String)
                           Tick(f, "700102")
@@ -265,7 +247,7 @@ Public Class ReqQueueTests
 
     <Fact>
     Public Sub CancellingTheWarningSendsNoApproval()
-        Dim f = Start()
+        Dim f = StartOnReqTab()
         Tick(f, "700101")
         Dim asked = Answer(Warning, DialogResult.Cancel)
         f.tsbApprove.PerformClick()

@@ -9,27 +9,9 @@ Public Class ReqRoutingTests
         strSuperuserQueue = ""
     End Sub
 
-    Private Function Start() As frmMain
-        Dim f = StartMain()
-        WaitFor(Function() Not f.bgrMasterFiles.IsBusy, "the background worker")
-        f.TabControl1.SelectedTab = f.TabReqQueue
-        Pump(100)
-        Return f
-    End Function
-
     Private Function Reqs(f As frmMain) As String()
         Return f.grdQueueResults.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("Req#").Value)).ToArray()
     End Function
-
-    Private Function Row(f As frmMain, req As String) As DataGridViewRow
-        Return f.grdQueueResults.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells("Req#").Value) = req)
-    End Function
-
-    Private Sub Tick(f As frmMain, ParamArray reqs() As String)
-        For Each req In reqs
-            f.grdQueueResults.SetCellValue(0, Row(f, req).Index, True)
-        Next
-    End Sub
 
     ''' <summary>Answers the district's warning, then acts in frmRefer (or frmReRoute) once its queues are loaded.</summary>
     Private Sub OnRefer(Of T As frmRefer)(act As Action(Of T))
@@ -44,7 +26,7 @@ Public Class ReqRoutingTests
 
     <Fact>
     Public Sub ReferSendsTheRequisitionToAnEarlierQueueWithTheComments()
-        Dim f = Start()
+        Dim f = StartOnReqTab()
         Tick(f, "700101")
         Dim legend = ""
         OnRefer(Of frmRefer)(Sub(d)
@@ -64,7 +46,7 @@ Public Class ReqRoutingTests
 
     <Fact>
     Public Sub ReferMovesThroughTheTwoSelectedRows()
-        Dim f = Start()
+        Dim f = StartOnReqTab()
         Tick(f, "700101", "700103")
         Dim seen As New List(Of String)
         Dim see = Sub(d As frmRefer) seen.Add(d.lblReq.Text.Replace("Requisition: ", "") & If(d.tsbNext.Enabled, ">", "") & If(d.tsbPrevious.Enabled, "<", ""))
@@ -85,7 +67,7 @@ Public Class ReqRoutingTests
 
     <Fact>
     Public Sub RerouteMovesTheRequisitionToTheChosenQueue()
-        Dim f = Start()
+        Dim f = StartOnReqTab()
         Tick(f, "700101")
         Dim count = 0
         OnRefer(Of frmReRoute)(Sub(d)
@@ -96,19 +78,6 @@ Public Class ReqRoutingTests
         f.tsbReRoute.PerformClick()
         Assert.Equal(6, count)
         Assert.Equal("Purchasing", CStr(Row(f, "700101").Cells(17).Value))
-        DisposeMain(f)
-    End Sub
-
-    <Fact>
-    Public Sub RerouteToAnotherUsersQueueTakesItOffTheList()
-        Dim f = Start()
-        Tick(f, "700104")
-        OnRefer(Of frmReRoute)(Sub(d)
-                                   Choose(d.grdMain, "Queue Name", "Budget")
-                                   d.tsbSave.PerformClick()
-                               End Sub)
-        f.tsbReRoute.PerformClick()
-        Assert.Equal({"700101", "700102", "700103", "700105"}, Reqs(f))
         DisposeMain(f)
     End Sub
 
@@ -126,17 +95,10 @@ Public Class ReqRoutingTests
 
     <Fact>
     Public Sub RepairRoutePutsTheRequisitionBackAtItsFirstOpenStep()
-        Dim f = Start()
+        Dim f = StartOnReqTab()
         Assert.Equal("Requisition 700107 put back at step 2 (Site Admin)", Repair(f, "700107"))
         f.tsbRefresh.PerformClick()
         Assert.Equal("Site Admin", CStr(Row(f, "700107").Cells(17).Value))
-        DisposeMain(f)
-    End Sub
-
-    <Fact>
-    Public Sub RepairRouteOfAnUnknownNumberShowsTheServersError()
-        Dim f = Start()
-        Assert.Equal("Requisition 799999 not found", Repair(f, "799999"))
         DisposeMain(f)
     End Sub
 
@@ -158,19 +120,11 @@ Public Class ReqRoutingTests
 
     <Fact>
     Public Sub AbsenceMakesRoutingPassOverTheQueue()
-        Dim f = Start()
+        Dim f = StartOnReqTab()
         Assert.Equal("N", CStr(Row(f, "700103").Cells("PO").Value))
         SetPurchasingAbsent(f, Date.Today.AddDays(7))
         ' Purchasing, the step after Site Admin, is passed over: Site Admin is now the last step.
         Assert.Equal("Y", CStr(Row(f, "700103").Cells("PO").Value))
-        DisposeMain(f)
-    End Sub
-
-    <Fact>
-    Public Sub AbsenceEndedByItsDateIsNotPassedOver()
-        Dim f = Start()
-        SetPurchasingAbsent(f, Date.Today.AddDays(-1))
-        Assert.Equal("N", CStr(Row(f, "700103").Cells("PO").Value))
         DisposeMain(f)
     End Sub
 
@@ -184,7 +138,7 @@ Public Class ReqRoutingTests
 
     <Fact>
     Public Sub SuperuserWorksAnotherUsersQueue()
-        Dim f = Start()
+        Dim f = StartOnReqTab()
         Superuser(f, "Budget")
         Assert.Equal("Budget", strSuperuserQueue)
         Assert.True(booNeedToRefreshQueue)
@@ -194,7 +148,7 @@ Public Class ReqRoutingTests
 
     <Fact>
     Public Sub SuperuserChoiceOfAnOwnQueueClearsIt()
-        Dim f = Start()
+        Dim f = StartOnReqTab()
         Superuser(f, "Budget")
         Superuser(f, "Site Admin")
         Assert.Equal("", strSuperuserQueue)

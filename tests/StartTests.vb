@@ -9,13 +9,6 @@ Imports TELTANORSystem.TELTANORNetBase
 ''' <summary>Jobs 1 to 6: start, refresh, grid output, print screen, settings, about/status/exit.</summary>
 Public Class StartTests
 
-    ''' <summary>StartMain, then waits for the background worker that fills the HR grid's flags.</summary>
-    Private Function Start(Optional user As String = "JSMITH", Optional keepFolder As String = Nothing) As frmMain
-        Dim f = StartMain(user, keepFolder)
-        WaitFor(Function() Not f.bgrMasterFiles.IsBusy, "the background worker")
-        Return f
-    End Function
-
     Private Function TabNames(f As frmMain) As String()
         Return f.TabControl1.TabPages.Cast(Of TabPage)().Select(Function(p) p.Name).ToArray()
     End Function
@@ -77,7 +70,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub StartShowsOnlyTheHRQueueForAnHROnlyUser()
-        Dim f = Start("HRONLY")
+        Dim f = StartMain("HRONLY")
         Assert.Equal({"TabHRQueue"}, TabNames(f))
         Assert.Equal({"1001", "1003", "1005", "1007", "1008"}, Column(f.grdHRWFQueueResults, "ReqNo"))
         DisposeMain(f)
@@ -101,7 +94,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub RefreshReloadsTheQueueOfEachTab()
-        Dim f = Start()
+        Dim f = StartMain()
         ' Another client approves HR request 1008 and reroutes requisition 700103: both leave JSMITH's queues.
         Dim result As HrrqRoutingActionResultDto = Nothing, err = ""
         Assert.True(New WebApiSyncCalls(Of HrrqRoutingActionResultDto)().UpDateSingleRecord("/HrrqAppRoute/01/2026", result, err,
@@ -120,7 +113,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub GridOutputWritesTheRowsOfTheCurrentTab()
-        Dim f = Start()
+        Dim f = StartMain()
         Dim temp = Path.Combine(DataFolder, "temp")
         f.TabControl1.SelectedTab = f.TabHRQueue
         f.tsbGridOutput.PerformClick()
@@ -137,7 +130,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub PrintScreenWritesTheFormAsAnImage()
-        Dim f = Start()
+        Dim f = StartMain()
         f.tsbPrintScreen.PerformClick()
         Using img As New Bitmap(Directory.GetFiles(Path.Combine(DataFolder, "temp"), "frmMain_*.png").Single())
             Assert.Equal(f.ClientSize, img.Size)
@@ -150,7 +143,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub SettingsComeBackAtTheNextStartUntilClearSettingsIsConfirmed()
-        Dim f = Start()
+        Dim f = StartMain()
         f.Size = New Size(1150, 760)
         f.grdHRWFQueueResults.Columns("ReqDesc").Width = 321
         f.grdQueueResults.Columns("Vendor").Width = 123
@@ -163,7 +156,7 @@ Public Class StartTests
         WhenMessageBox(DialogResult.No)
         f.tsmClearSettings.PerformClick()
         ExitTheProgram(f)
-        f = Start("JSMITH", DataFolder)
+        f = StartMain("JSMITH", DataFolder)
         Assert.Equal(New Size(1150, 760), f.Size)
         Assert.Equal(321, f.grdHRWFQueueResults.Columns("ReqDesc").Width)
         Assert.Equal(123, f.grdQueueResults.Columns("Vendor").Width)
@@ -173,7 +166,7 @@ Public Class StartTests
         WhenMessageBox(DialogResult.Yes)
         f.tsmClearSettings.PerformClick()
         ExitTheProgram(f)
-        f = Start("JSMITH", DataFolder)
+        f = StartMain("JSMITH", DataFolder)
         Assert.Equal(New Size(1058, 685), f.Size)
         Assert.Equal(210, f.grdHRWFQueueResults.Columns("ReqDesc").Width)
         Assert.Equal("Show in Popup", f.qcmbMode.Text)
@@ -184,7 +177,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub AboutAndStatusOpenAndExitBeginsTheClose()
-        Dim f = Start()
+        Dim f = StartMain()
         Dim about = ""
         WhenShown(Of Form)(Sub(a)
                                about = a.Controls(0).Text

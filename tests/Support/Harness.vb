@@ -5,6 +5,7 @@ Imports System.Reflection
 Imports System.Threading
 Imports MideNor
 Imports MideNorServer
+Imports TELTANORSystem.GUI.Controls
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -41,13 +42,65 @@ Public Module Harness
         EntryPoint.Connect("127.0.0.1", socketPort, httpPort, "01", "26", user, DataFolder)
     End Sub
 
-    ''' <summary>Signs the user in and opens the main window as Sub Main does; Load runs the first reads.</summary>
+    ''' <summary>
+    ''' Signs the user in and opens the main window as Sub Main does; Load runs the first reads, then the
+    ''' background worker fills the HR grid's flags.
+    ''' </summary>
     Public Function StartMain(Optional user As String = "JSMITH", Optional keepFolder As String = Nothing) As frmMain
         SignIn(user, keepFolder)
         Dim f As New frmMain
         f.Show()
         Pump()
+        WaitFor(Function() Not f.bgrMasterFiles.IsBusy, "the background worker")
         Return f
+    End Function
+
+    ''' <summary>StartMain, then the Requisition Queue tab is chosen.</summary>
+    Public Function StartOnReqTab(Optional user As String = "JSMITH") As frmMain
+        Dim f = StartMain(user)
+        f.TabControl1.SelectedTab = f.TabReqQueue
+        Pump(100)
+        Return f
+    End Function
+
+    ''' <summary>The grid of the tab shown: the requisitions on the Requisition Queue tab, else the HR requests.</summary>
+    Public Function Grid(f As frmMain) As TELTANORGridNET
+        Return If(f.TabControl1.SelectedTab Is f.TabReqQueue, f.grdQueueResults, f.grdHRWFQueueResults)
+    End Function
+
+    ''' <summary>The row of the shown grid with the request (ReqNo) or requisition (Req#) number; Nothing when none.</summary>
+    Public Function Row(f As frmMain, number As String) As DataGridViewRow
+        Dim g = Grid(f), key = If(g Is f.grdQueueResults, "Req#", "ReqNo")
+        Return g.Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(r) CStr(r.Cells(key).Value) = number)
+    End Function
+
+    Public Function Cell(f As frmMain, column As String, number As String) As String
+        Return CStr(Row(f, number)?.Cells(column).Value)
+    End Function
+
+    ''' <summary>Ticks the rows' select boxes in the shown grid, as the user does before a toolbar action.</summary>
+    Public Sub Tick(f As frmMain, ParamArray numbers As String())
+        For Each n In numbers
+            Grid(f).SetCellValue(0, Row(f, n).Index, True)
+        Next
+        Grid(f).EndEdit()
+    End Sub
+
+    ''' <summary>A left click on a cell of the shown grid, as the grid raises it.</summary>
+    Public Sub ClickCell(f As frmMain, column As String, number As String)
+        Dim g = Grid(f)
+        GetType(DataGridView).GetMethod("OnCellMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g,
+            {New DataGridViewCellMouseEventArgs(g.Columns(column).Index, Row(f, number).Index, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+    End Sub
+
+    ''' <summary>Closes the next print preview and hands back its caption and text.</summary>
+    Public Function Preview() As Func(Of String())
+        Dim seen As String() = Nothing
+        WhenShown(Of Form)(Sub(p)
+                               seen = {p.Text, p.Controls("txtInstaPrint").Text}
+                               p.Close()
+                           End Sub, Function(p) p.Name = "frmInstaPrint")
+        Return Function() seen
     End Function
 
     ''' <summary>Lets the window handle what is waiting (paint, posted replies, the background worker).</summary>

@@ -28,7 +28,7 @@ Namespace TELTANORSystem.TELTANORNetBase
         Public TaskInfo As ServerTaskInfo
         Public CommandInfo As ServerCommandInfo
         Public ServerDataType As String = ""
-        Public TimeoutSeconds As Integer = 30
+        Private Const TimeoutSeconds As Integer = 30
         Friend Shared LastReply As String = "(none)"
         Private Shared ReadOnly Latin1 As Encoding = Encoding.GetEncoding("ISO-8859-1")
         Private ReadOnly _host As String

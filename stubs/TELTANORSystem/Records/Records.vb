@@ -30,7 +30,6 @@ Namespace TELTANORSystem.Databases.GLDSYS
         Public Property PotDist As String
         Public Property PotType As String
         Public Property PotDesc As String
-        Public Property PotAutoNumber As String
     End Class
 
     Public Class M_BUYER_MASTER
