@@ -144,12 +144,12 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Tab 0 allows only Refresh, and tab 1 turns on the PO and user menus. Any other tab leaves
-    ''' every menu as it was.
+    ''' The HR tab allows only Refresh, and the requisition tab turns on the PO and user menus. Any
+    ''' other tab leaves every menu as it was.
     ''' </summary>
     Private Sub EnableDisableMenuOptions()
-        Select Case Me.TabControl1.SelectedIndex
-            Case 0
+        Select Case True
+            Case Me.TabControl1.SelectedTab Is TabHRQueue
                 mnuApprovedPOs.Enabled = False
                 mnuRefresh.Enabled = True
                 mnuAssnPO.Enabled = False
@@ -159,7 +159,7 @@ Partial Public Class frmMain
                 mnuSuperuser.Enabled = False
                 mnuRefer.Enabled = False
                 mnuCancel.Enabled = False
-            Case 1
+            Case Me.TabControl1.SelectedTab Is TabReqQueue
                 mnuApprovedPOs.Enabled = True
                 mnuRefresh.Enabled = True
                 mnuAssnPO.Enabled = True

@@ -641,6 +641,8 @@ Partial Public Class frmMain
         End If
 
         If Not UserSecurityManager.USERSEC_HRWFQM.CanAccessHRWF() Then
+            ' Chosen first: under Mono, removing the chosen tab leaves the tab that takes its place hidden.
+            TabControl1.SelectedTab = TabReqQueue
             TabControl1.TabPages.Remove(TabHRQueue)
         Else
             access = True

@@ -76,7 +76,7 @@ Public Class ReqRoutingTests
                                    d.tsbSave.PerformClick()
                                End Sub)
         f.tsbReRoute.PerformClick()
-        Assert.Equal(6, count)
+        Assert.Equal(7, count)
         Assert.Equal("Purchasing", CStr(Row(f, "700101").Cells(17).Value))
         DisposeMain(f)
     End Sub

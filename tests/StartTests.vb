@@ -77,6 +77,16 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub StartShowsTheRequisitionQueueAndItsMenusForARequisitionOnlyUser()
+        Dim f = StartMain("RQONLY")
+        Assert.Equal({"TabReqQueue"}, TabNames(f))
+        Assert.True(f.grdQueueResults.Visible)
+        Assert.Equal({"700109", "700110"}, Column(f.grdQueueResults, "Req#"))
+        Assert.True(f.mnuApprovedPOs.Enabled AndAlso f.mnuAssnPO.Enabled AndAlso f.mnuSetAbsence.Enabled AndAlso f.mnuPOQuickView.Enabled AndAlso f.mnuSuperuser.Enabled)
+        DisposeMain(f)
+    End Sub
+
+    <Fact>
     Public Sub StartRefusesAUserWithoutAccess()
         SignIn("NOACCESS")
         Dim f As New frmMain
