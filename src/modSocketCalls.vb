@@ -105,7 +105,7 @@ Module modSocketCalls
     ''' </summary>
     Friend Function CommentLines(strText As String) As List(Of String)
         Dim lines As New List(Of String)
-        For Each strLine As String In strText.Replace(vbLf, "").Split(CChar(vbCr))
+        For Each strLine As String In strText.Split(CChar(vbCr), CChar(vbLf))
             strLine = strLine.TrimEnd()
             Do While strLine.Length > 50
                 Dim intCut As Integer = strLine.LastIndexOf(" "c, 50)

@@ -93,7 +93,7 @@ Public Class HRQueueTests
         DisposeMain(f)
     End Sub
 
-    ''' <summary>At the end of its route a request needs its positions first: cancelled, nothing is approved; an existing number is refused.</summary>
+    ''' <summary>At the end of its route a request needs its positions first: cancelled, nothing is approved; an existing number is refused, also typed without its zeros.</summary>
     <Fact>
     Public Sub EndOfRouteApprovalCreatesPositions()
         Dim f = StartMain()
@@ -107,7 +107,7 @@ Public Class HRQueueTests
                                    description = d.txtDescription.Text
                                    d.numPositions.Value = 2
                                    WhenShown(Of frmEnterMultiplePositions)(Sub(p)
-                                                                               p.grdMain.SetCellValue(1, 0, "100200")
+                                                                               p.grdMain.SetCellValue(1, 0, "3104")
                                                                                p.grdMain.SetCellValue(1, 1, "100310")
                                                                                refused = WhenMessageBox()
                                                                                p.btnOK.PerformClick()
@@ -115,10 +115,12 @@ Public Class HRQueueTests
                                                                                p.btnOK.PerformClick()
                                                                            End Sub)
                                    d.btnOK.PerformClick()
+                                   ' A save the server refuses leaves the dialog open: closed here, so that the test fails rather than waits.
+                                   If d.Visible Then d.Close()
                                End Sub)
         Click(f, f.tsbApprove)
         Assert.Equal("Library technician position", description)
-        Assert.Contains("100200", refused())
+        Assert.Equal("The position number entered (3104) already exists.", refused())
         Assert.True(GlobalServerCalls.PositionExists("01", "26", "100310"))
         Assert.True(GlobalServerCalls.PositionExists("01", "26", "100311"))
         Assert.Equal("1001,1002,1005,1006,1008", Listed(f))

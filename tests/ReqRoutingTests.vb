@@ -31,7 +31,8 @@ Public Class ReqRoutingTests
         Dim legend = ""
         OnRefer(Of frmRefer)(Sub(d)
                                  legend = String.Join(",", d._ReferLegend.Select(Function(q) q.SequenceNumber.Trim & " " & q.QueueName.Trim))
-                                 d.txtComments.Text = "Please add the account numbers."
+                                 ' A line ends as the text box under Mono ends it when Enter is typed.
+                                 d.txtComments.Text = "Wrong account on line 2." & vbLf & "Please fix and resend."
                                  d.tsbSave.PerformClick()
                              End Sub)
         f.tsbRefer.PerformClick()
@@ -40,7 +41,8 @@ Public Class ReqRoutingTests
         Assert.DoesNotContain("700101", Reqs(f))
         Dim notes As List(Of String) = Nothing, err = ""
         Assert.True(SendSocketRequest("03", "11", "012670010101000001", notes, err, 90))
-        Assert.Contains(notes, Function(n) n.Contains("JSMITH") AndAlso n.Contains("Please add the account numbers."))
+        Assert.Contains(notes, Function(n) n.Contains("JSMITH") AndAlso n.TrimEnd().EndsWith("Referred  Wrong account on line 2."))
+        Assert.Contains(notes, Function(n) n.Contains("JSMITH") AndAlso n.TrimEnd().EndsWith("Referred  Please fix and resend."))
         DisposeMain(f)
     End Sub
 

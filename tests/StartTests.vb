@@ -126,9 +126,17 @@ Public Class StartTests
         Dim f = StartMain()
         Dim temp = Path.Combine(DataFolder, "temp")
         f.TabControl1.SelectedTab = f.TabHRQueue
+        ' 1002 ticked; 1005 ticked by a click on its box, which leaves the edit pending in the current cell.
+        Tick(f, "1002")
+        Dim g = f.grdHRWFQueueResults
+        g.CurrentCell = g.Item(0, Row(f, "1005").Index)
+        g.BeginEdit(False)
+        CType(g.CurrentCell, IDataGridViewEditingCell).EditingCellFormattedValue = True
+        g.NotifyCurrentCellDirty(True)
         f.tsbGridOutput.PerformClick()
         Dim hr = File.ReadAllLines(Directory.GetFiles(temp, "grdHRWFQueueResults_*.csv").Single())
         Assert.Equal(7, hr.Length)
+        Assert.Equal({"1002", "1005"}, hr.Where(Function(l) l.StartsWith("""True""")).Select(Function(l) l.Split(","c)(2).Trim(""""c)))
         Assert.Contains("""Longevity increase""", hr(6))
         f.TabControl1.SelectedTab = f.TabReqQueue
         f.tsmGridOutput.PerformClick()

@@ -25,6 +25,8 @@ End Class
 Public Class StandInServer
     Private Shared ReadOnly Latin1 As Encoding = Encoding.GetEncoding(28591)
     Private Shared ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
+    ''' <summary>The HR function type code of each HR attachment doc type.</summary>
+    Private Shared ReadOnly HrFunctionTypes As New Dictionary(Of String, String) From {{"32", "001001"}, {"33", "001002"}, {"34", "001003"}}
     Private ReadOnly _data As SeedData
     Private ReadOnly _host As String
     Private ReadOnly _socketPort As Integer
@@ -357,7 +359,7 @@ Public Class StandInServer
             Case "api/hrrqpositions"
                 Dim r = HrByNo(P(4))
                 Dim numbers = If(TryCast(body, JArray), New JArray()).Select(Function(t) t.ToString().Trim()).ToList()
-                Dim taken = numbers.FirstOrDefault(Function(x) _data.Positions.Contains(x))
+                Dim taken = numbers.FirstOrDefault(AddressOf PositionExists)
                 If taken IsNot Nothing Then Throw New StandInError("Position " & taken & " already exists")
                 _data.Positions.AddRange(numbers)
                 Return New With {.RequestId = r.WfReqNo, .Message = numbers.Count & " position(s) added"}
@@ -377,7 +379,7 @@ Public Class StandInServer
                 If Same(P(2), "GLDSYS.M_PO_TYPE") Then Return _data.PoTypes.Where(Function(x) x.PotDist = P(3)).Select(Function(x) New With {x.PotDist, x.PotType, x.PotDesc, x.PotAutoNumber}).ToList()
                 If Same(P(2), "GLDSYS.M_BUYER_MASTER") Then Return _data.Buyers.Where(Function(x) x.BuyDist = P(3)).ToList()
             Case "svc/positions"
-                Return New With {.Exists = _data.Positions.Contains(P(4).Trim())}
+                Return New With {.Exists = PositionExists(P(4))}
             Case "svc/notes"
                 If method = "POST" Then
                     If Arg(body, Nothing, "Text").Trim() = "" Then Throw New StandInError("The note has no text")
@@ -389,8 +391,12 @@ Public Class StandInServer
                 Return NotesOf(P(4), P(5)).Select(AddressOf NoteDto).ToList()
             Case "svc/attachments"
                 Dim kind = If(IsNumeric(P(2)), "HR", P(2).ToUpperInvariant())
+                ' An HR request's attachments answer only the doc type of its function type, and are listed under that code.
+                Dim code As String = P(2)
+                If kind = "HR" AndAlso Not HrFunctionTypes.TryGetValue(P(2), code) Then code = ""
+                Dim asked = Function(a As Attachment) kind <> "HR" OrElse _data.HrRequests.Any(Function(r) N(r.WfReqNo) = N(a.DocNo) AndAlso r.FunctionType = code)
                 ' A "*REQ" or "*PO" attachment (one of the traditional documents) keeps its own doc type.
-                Return _data.Attachments.Where(Function(a) a.DocType.TrimStart("*"c) = kind AndAlso N(a.DocNo) = N(P(5))).Select(Function(a) New With {.DocType = If(a.DocType.StartsWith("*"), a.DocType, P(2)), a.Description, a.FileName,
+                Return _data.Attachments.Where(Function(a) a.DocType.TrimStart("*"c) = kind AndAlso N(a.DocNo) = N(P(5)) AndAlso asked(a)).Select(Function(a) New With {.DocType = If(a.DocType.StartsWith("*"), a.DocType, code), a.Description, a.FileName,
                                                                                                                                    .Content = Convert.ToBase64String(Encoding.UTF8.GetBytes(a.Text))}).ToList()
         End Select
         Throw New StandInError("No route " & method & " /" & String.Join("/", seg), 404)
@@ -454,6 +460,11 @@ Public Class StandInServer
             o("MiscFlag" & i.ToString("00")) = Mid(r.MiscFlags.PadRight(10), i, 1)
         Next
         Return o
+    End Function
+
+    ''' <summary>Position numbers are compared without their leading zeros.</summary>
+    Private Function PositionExists(number As String) As Boolean
+        Return _data.Positions.Any(Function(x) N(x) = N(number))
     End Function
 
     Private Function HrByNo(reqNo As String) As HrRequest

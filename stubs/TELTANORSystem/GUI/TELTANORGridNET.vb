@@ -164,6 +164,8 @@ Namespace TELTANORSystem.GUI.Controls
 
         ''' <summary>Writes the visible columns as a CSV file (a new file each time) into FileSaveLocation and names it in the form's status.</summary>
         Public Sub OutputGrid()
+            ' A box ticked by a click is still being edited: its value is committed before the cells are read.
+            CommitEdit(DataGridViewDataErrorContexts.Commit)
             Dim cols = Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).ToList()
             Dim sb As New StringBuilder
             sb.AppendLine(String.Join(",", cols.Select(Function(c) Csv(c.HeaderText))))
