@@ -242,7 +242,10 @@ Public Class frmApprovalNotesHRWF
         ' Wrapping and row resizing are applied after all rows are filled, so multi-line comment
         ' cells show at full height.
         grdData.DefaultCellStyle.WrapMode = DataGridViewTriState.True
-        grdData.AutoResizeRows()
+        ' Each comment line gets a line of the row (the grid's own row sizing does not count line breaks everywhere).
+        For Each r As DataGridViewRow In grdData.Rows
+            r.Height = CStr(r.Cells(2).Value).Split(CChar(vbLf)).Length * r.Cells(2).InheritedStyle.Font.Height + 8
+        Next
 
         Return Nothing
 

@@ -586,6 +586,7 @@ Partial Class frmHRSettings
         '
         'qcmbDisplayAddtl
         '
+        Me.qcmbDisplayAddtl.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.qcmbDisplayAddtl.FormattingEnabled = True
         Me.qcmbDisplayAddtl.Location = New System.Drawing.Point(134, 27)
         Me.qcmbDisplayAddtl.Name = "qcmbDisplayAddtl"

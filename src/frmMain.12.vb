@@ -49,16 +49,16 @@ Partial Public Class frmMain
     Private Function ApproveHRWF() As Task(Of String)
         DisplayStatus("")
         QueueRowSelected(True, Me.grdHRWFQueueResults)
-        ' Positions are created from the current row only, and only when it is at the end of its
-        ' route. If creation fails, nothing in the selection is approved.
-        If Me.grdHRWFQueueResults.Item(CHRWFEndofRoute, Me.grdHRWFQueueResults.RowIndex).Value.ToString = "Y" Then
-            If CreatePositions() = False Then
-                Exit Function
-            End If
-        End If
         ' Each pass approves the row at RowIndex, then clears its check and moves on. The first
         ' failed call stops the loop, so rows after it stay selected and unapproved.
         Do Until QueueRowSelected(False, Me.grdHRWFQueueResults) = False
+            ' Positions are created for the row when it is at the end of its route. If creation
+            ' fails, neither it nor the rows after it are approved.
+            If Me.grdHRWFQueueResults.Item(CHRWFEndofRoute, Me.grdHRWFQueueResults.RowIndex).Value.ToString = "Y" Then
+                If CreatePositions() = False Then
+                    Exit Function
+                End If
+            End If
             _booUpdateSuccess = MakeCallForApprovalHRWF(New List(Of HrrqApprovalActionCommentsDto))
             If Not _booUpdateSuccess Then Exit Function
             ClearCheckForRow()

@@ -252,6 +252,8 @@ Partial Public Class frmMain
         If hrWfReqDetail Is Nothing Then
             Return ""
         End If
+        ' The rows of an earlier View go first.
+        _dtHRWFFieldData.Rows.Clear()
         With hrWfReqDetail
 
 

@@ -60,13 +60,14 @@ Partial Public Class frmMain
         grdQueueResults.EndEdit()
         Dim intRowIndex As Integer = 0
 
-        ' CanApproveThisReq runs on every pass, before the check box is tested; a False result
+        ' CanApproveThisReq runs on every checked row, made the current row; a False result
         ' abandons the remaining rows and the PO assignment step below.
         For intRowIndex = 0 To grdQueueResults.RowCount - 1
-            If CanApproveThisReq() = False Then Exit Sub
             ' Only checked rows whose PO assign flag is "P" go through approval here; the first
             ' failed update stops the whole routine.
             If (CBool(grdQueueResults.GetCellValue(0, intRowIndex))) Then
+                grdQueueResults.GoToRow(intRowIndex)
+                If CanApproveThisReq() = False Then Exit Sub
                 If QueuePOAssignFlag = "P" Then
                     MakeCallForApproval()
                     If _booUpdateSuccess = False Then Exit Sub

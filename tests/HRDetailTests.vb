@@ -79,14 +79,19 @@ Public Class HRDetailTests
     Public Sub ViewShowsTheRequestsFieldsAndApplicationData()
         Dim f = StartMain()
         f.grdHRWFQueueResults.GoToRow(Row(f, "1001").Index)
-        Dim text As String = Nothing
-        WhenShown(Of frmQuickPeekGrid)(Sub(q)
-                                           text = GridText(q.grdQuickPeek)
-                                           q.Close()
-                                       End Sub)
-        f.tsbView.PerformClick()
+        Dim text As String = Nothing, rows As New List(Of Integer)
+        ' Viewed twice: the second View lists the fields once, as the first.
+        For i = 1 To 2
+            WhenShown(Of frmQuickPeekGrid)(Sub(q)
+                                               text = GridText(q.grdQuickPeek)
+                                               rows.Add(q.grdQuickPeek.RowCount)
+                                               q.Close()
+                                           End Sub)
+            f.tsbView.PerformClick()
+        Next
         Assert.Contains("Description|New math teacher position", text)
         Assert.Contains("MOYR|12.00", text)
+        Assert.Equal(rows(0), rows(1))
         DisposeMain(f)
     End Sub
 
@@ -123,13 +128,16 @@ Public Class HRDetailTests
     Public Sub AppNotesShowTheRoutingHistoryComments()
         Dim f = StartMain()
         f.grdHRWFQueueResults.GoToRow(Row(f, "1003").Index)
-        Dim text As String = Nothing
+        Dim text As String = Nothing, tall = False
         WhenShown(Of frmApprovalNotesHRWF)(Sub(n)
                                                text = GridText(n.grdData)
+                                               ' The two-line comment's row is at least two lines high.
+                                               tall = n.grdData.Rows(0).Height >= 2 * n.grdData.Rows(0).Cells(2).InheritedStyle.Font.Height
                                                n.Close()
                                            End Sub)
         ClickCell(f, "AppNotes", "1003")
         Assert.Equal("John Smith|HRMGR|Funded from the library budget." & vbCrLf & "Create the position before approving.", text)
+        Assert.True(tall)
         DisposeMain(f)
     End Sub
 

@@ -59,14 +59,20 @@ Public Class HRQueueTests
     <Fact>
     Public Sub SettingsRangeIsKeptAndFiltersByAge()
         Dim f = StartMain()
+        Dim shown = ""
         WhenShown(Of frmHRSettings)(Sub(s)
                                         s.qcmbDisplayAddtl.SelectedValue = "X"
                                         s.qchkRange1.Checked = True
                                         s.qtxtDateRange1From.Text = "2"
                                         s.qtxtDateRange1To.Text = "5"
+                                        ' A value typed in the box that is none of its choices does not stand: the box
+                                        ' shows the choice that OK stores.
+                                        s.qcmbDisplayAddtl.Text = "Expanded"
+                                        shown = s.qcmbDisplayAddtl.Text
                                         s.btnOK.PerformClick()
                                     End Sub)
         f.mnuHRQueueSettings.PerformClick()
+        Assert.Equal("Expanded Display", shown)
         ' Closing saves the settings; FormClosed would end the process, so its two steps run here.
         GetType(Form).GetMethod("OnFormClosing", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {New FormClosingEventArgs(CloseReason.UserClosing, False)})
         QSSXDSProxy.UpdateSettings()
@@ -93,7 +99,10 @@ Public Class HRQueueTests
         DisposeMain(f)
     End Sub
 
-    ''' <summary>At the end of its route a request needs its positions first: cancelled, nothing is approved; an existing number is refused, also typed without its zeros.</summary>
+    ''' <summary>
+    ''' At the end of its route a request needs its positions first: cancelled, nothing is approved; an existing
+    ''' number is refused, also typed without its zeros; a row ticked before it does not pass it by.
+    ''' </summary>
     <Fact>
     Public Sub EndOfRouteApprovalCreatesPositions()
         Dim f = StartMain()
@@ -118,12 +127,14 @@ Public Class HRQueueTests
                                    ' A save the server refuses leaves the dialog open: closed here, so that the test fails rather than waits.
                                    If d.Visible Then d.Close()
                                End Sub)
+        Tick(f, "1001")
         Click(f, f.tsbApprove)
         Assert.Equal("Library technician position", description)
         Assert.Equal("The position number entered (3104) already exists.", refused())
         Assert.True(GlobalServerCalls.PositionExists("01", "26", "100310"))
         Assert.True(GlobalServerCalls.PositionExists("01", "26", "100311"))
         Assert.Equal("1001,1002,1005,1006,1008", Listed(f))
+        Assert.Equal("HRMGR", Cell(f, "QueueName", "1001"))
         DisposeMain(f)
     End Sub
 

@@ -118,26 +118,30 @@ Public Class ReqQueueTests
         DisposeMain(f)
     End Sub
 
+    ''' <summary>The ticked rows with PO flag P are approved first, each asking for its PO number; the others get theirs in the dialog.</summary>
     <Fact>
-    Public Sub AssignPOInTheDialogTakesEachSelectedRowInTurn()
+    Public Sub AssignPOApprovesEachTickedPRowThenAssignsTheOthersInTheDialog()
         Dim f = StartOnReqTab()
         frmMain._UsersecRQRQMG.CommentsControlFlag = ""
         Tick(f, "700104", "700105")
         Answer(Warning)
-        Dim status = ""
+        Dim asked = ""
+        WhenShown(Of frmPONumber)(Sub(d)
+                                      asked = f.QueueSelectedReq
+                                      d.txtPONumber.Text = "260555"
+                                      d.btnOK.PerformClick()
+                                  End Sub)
         WhenShown(Of frmAssignPONote)(Sub(d)
+                                          d.txtComments.Text = "Carts for the library."
                                           d.tsbSave.PerformClick()
-                                          d.tsbSave.PerformClick()
-                                          status = d.tslStatus.Text
-                                          d.txtPONumber.Text = "260555"
-                                          d.txtComments.Text = "Lease renewal."
-                                          d.tsbSave.PerformClick()
+                                          ' A row left in the dialog is not waited for.
+                                          If d.Visible Then d.Close()
                                       End Sub)
         f.tsbAssnPO.PerformClick()
-        Assert.Equal("A PO number could not be assigned automatically: enter one.", status)
-        Assert.Equal({"260101 700104", "260555 700105"}, POs())
+        Assert.Equal("700105", asked)
+        Assert.Equal({"260555 700105", "260101 700104"}, POs())
         Assert.Equal({"700101", "700102", "700103"}, Reqs(f))
-        Assert.Contains("Lease renewal.", History("012670010501000001"))
+        Assert.Contains("Carts for the library.", History("012670010401000001"))
         DisposeMain(f)
     End Sub
 
