@@ -462,6 +462,12 @@ Partial Public Class frmMain
         ' Old rows are cleared before the count check, so an empty result leaves an empty grid.
         ' The early return then skips rebinding the filter lists and the column-visibility update.
         _dtHRWFQueue.Rows.Clear()
+        ' The columns of the request data's fields are made afresh from the rows below.
+        Do While grdHRWFQueueResults.Columns.Count > CPOType
+            Dim strColumn As String = grdHRWFQueueResults.Columns(CPOType).DataPropertyName
+            grdHRWFQueueResults.Columns.RemoveAt(CPOType)
+            _dtHRWFQueue.Columns.Remove(strColumn)
+        Loop
         'no rows returned
         If score.Count = 0 Then
             Return ""
@@ -512,6 +518,18 @@ Partial Public Class frmMain
                 newRow(CHRWFAppNotes) = "No"
                 newRow(CHRWFReqNotes) = "No"
                 _dtHRWFQueue.Rows.Add(newRow)
+                ' Each named field of the request data has a column of its own after the existing
+                ' ones, for the "C" mode; a row without the field leaves it blank.
+                For Each strField() As String In RequestDataFields(If(row.RequestSpecificData, ""))
+                    If strField(0) = "" Then Continue For
+                    Dim strColumn As String = CHRWFExtraData & "." & strField(0)
+                    If Not _dtHRWFQueue.Columns.Contains(strColumn) Then
+                        _dtHRWFQueue.Columns.Add(strColumn)
+                        grdHRWFQueueResults.Columns.Add(strColumn, strField(0))
+                        grdHRWFQueueResults.Columns(strColumn).DataPropertyName = strColumn
+                    End If
+                    newRow(strColumn) = strField(1)
+                Next
                 ' Single quotes are doubled because DataTable.Select parses the text as a filter
                 ' expression. Each distinct function, requester and queue is added once, next to
                 ' the existing "All" row.
@@ -610,6 +628,19 @@ Partial Public Class frmMain
             Return ""
         End If
 
+    End Function
+
+    ''' <summary>
+    ''' The fields of a request's data as the request data popup lists them: "Site: 010; FTE: 1.00"
+    ''' gives {"Site", "010"} and {"FTE", "1.00"}; a part without a name gives {"", part}.
+    ''' </summary>
+    Private Function RequestDataFields(ByVal strData As String) As List(Of String())
+        Dim fields As New List(Of String())
+        For Each strField As String In strData.Split(";"c)
+            Dim strPair() As String = Split(strField, ":", 2)
+            fields.Add({If(strPair.Length > 1, Trim(strPair(0)), ""), Trim(strPair(strPair.Length - 1))})
+        Next
+        Return fields
     End Function
 
 #End Region

@@ -181,9 +181,8 @@ Partial Public Class frmMain
                             ' The popup lists the row's request data ("Site: 010; FTE: 1.00"), one field a row.
                             Dim strReqNo As String = grdHRWFQueueResults.Item(CHRWFReqNo, e.RowIndex).Value.ToString
                             For Each dr As DataRow In _dtHRWFRequestData.Select(CHRWFReqID & " = '" & strReqNo & "'") : dr.Delete() : Next
-                            For Each strField As String In grdHRWFQueueResults.Item(CHRWFExtraData, e.RowIndex).Value.ToString.Split(";"c)
-                                Dim strPair() As String = Split(strField, ":", 2)
-                                _dtHRWFRequestData.Rows.Add(strReqNo, If(strPair.Length > 1, Trim(strPair(0)), ""), Trim(strPair(strPair.Length - 1)))
+                            For Each strField() As String In RequestDataFields(grdHRWFQueueResults.Item(CHRWFExtraData, e.RowIndex).Value.ToString)
+                                _dtHRWFRequestData.Rows.Add(strReqNo, strField(0), strField(1))
                             Next
                             Dim _frmQuickView As New frmQuickPeekGrid("HRWF", "HR Request", grdHRWFQueueResults.Item(CHRWFReqNo, e.RowIndex).Value.ToString, _dtHRWFRequestData, CHRWFReqID, _hrwfGridName)
                             _frmQuickView.ShowDialog()

@@ -55,6 +55,22 @@ Public Class HRQueueTests
         DisposeMain(f)
     End Sub
 
+    ''' <summary>In the separate columns mode each field of the request data has a column with the rows' values; the popup mode hides them.</summary>
+    <Fact>
+    Public Sub SeparateColumnsModeShowsAColumnPerRequestDataField()
+        Dim f = StartMain()
+        Dim g = f.grdHRWFQueueResults
+        Dim fieldColumns = Function() g.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible AndAlso c.Name.StartsWith("ExtraData.")).Select(Function(c) c.HeaderText).OrderBy(Function(h) h).ToArray()
+        f.qcmbMode.SelectedValue = "C"
+        Assert.Equal({"FTE", "Longevity", "Range 22", "Site", "Stipend"}, fieldColumns())
+        Assert.False(g.Columns("ExtraData").Visible OrElse g.Columns("ExtraDataYesNo").Visible)
+        Assert.Equal({"010 Lincoln Elementary", "1.00", "", "1,500.00 per year"}, {Row(f, "1001").Cells("ExtraData.Site").FormattedValue, Row(f, "1001").Cells("ExtraData.FTE").FormattedValue,
+                                                                                  Row(f, "1005").Cells("ExtraData.Site").FormattedValue, Row(f, "1005").Cells("ExtraData.Stipend").FormattedValue})
+        f.qcmbMode.SelectedValue = ""
+        Assert.Empty(fieldColumns())
+        DisposeMain(f)
+    End Sub
+
     ''' <summary>The settings dialog's range and mode are kept for the next start, where the age filter uses the range.</summary>
     <Fact>
     Public Sub SettingsRangeIsKeptAndFiltersByAge()
