@@ -87,12 +87,12 @@ Friend Class DisplayQuickView
             ' The whole multi-line text is added as a single entry.
             inpMain.AddLine(sQuickViewText, 0)
 
-            ' Any error raised while showing the preview is swallowed, so the caller never sees a
-            ' failure.
+            ' An error raised while showing the preview is shown to the user here; it does not reach
+            ' the caller.
             Try
                 inpMain.ShowInstaPrint(True)   ' DISPLAY QV IN PREVIEW WINDOW
             Catch eX As Exception
-                'Nothing to do.
+                MsgBox(eX.Message, MsgBoxStyle.OkOnly, "HR Request")
             End Try
         End If
     End Sub
@@ -307,6 +307,7 @@ Friend Class DisplayQuickView
             Try
                 inpMain.ShowInstaPrint(False)   ' DISPLAY QV IN PREVIEW WINDOW
             Catch eX As Exception
+                MsgBox(eX.Message, MsgBoxStyle.OkOnly, "Purchase Order Quick View")
             End Try
         Else
             ' Shown when Initialize was given a False data flag. The array must still be
@@ -577,12 +578,12 @@ Friend Class DisplayQuickView
                 End If
             Next iLoop
 
-            Dim strHeaderInfoLabelLine As String = sHeaderInfoLabelLine.ToString
-            Dim strHeaderInfoDataLine As String = sHeaderInfoDataLine.ToString
-            Dim strVendorPhoneDataLine As String = sVendorPhoneDataLine.ToString
-            Dim strItemInfoDataLine As String = sItemInfoDataLine.ToString
-            Dim strAcctSumDataLine As String = sAcctSumDataLine.ToString
-            Dim strV1V2Lines As String = sV1V2Lines.ToString
+            Dim strHeaderInfoLabelLine As String = Net.WebUtility.HtmlEncode(sHeaderInfoLabelLine.ToString)
+            Dim strHeaderInfoDataLine As String = Net.WebUtility.HtmlEncode(sHeaderInfoDataLine.ToString)
+            Dim strVendorPhoneDataLine As String = Net.WebUtility.HtmlEncode(sVendorPhoneDataLine.ToString)
+            Dim strItemInfoDataLine As String = Net.WebUtility.HtmlEncode(sItemInfoDataLine.ToString)
+            Dim strAcctSumDataLine As String = Net.WebUtility.HtmlEncode(sAcctSumDataLine.ToString)
+            Dim strV1V2Lines As String = Net.WebUtility.HtmlEncode(sV1V2Lines.ToString)
 
             ' A section is written only if it holds visible text. A builder holding just blank
             ' lines, such as a message block with no messages, is left out entirely.

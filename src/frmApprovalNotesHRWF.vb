@@ -137,6 +137,8 @@ Public Class frmApprovalNotesHRWF
             ' give a top offset of 2.
             e.Graphics.DrawString(statusText, _tslEmployee.Font, foreBrush, leftMargin, (.ContentRectangle.Height - stringSize.Height) / 2)
         End With
+        backBrush.Dispose()
+        foreBrush.Dispose()
 
         Dim caption = "Approval Notes"
         Me.Text = caption
@@ -201,7 +203,7 @@ Public Class frmApprovalNotesHRWF
             DisplayStatus(errMsg)
         End If
 
-        If hrwfRoutingHistories.Count = 0 Then
+        If Not booStatus OrElse hrwfRoutingHistories.Count = 0 Then
             Return Nothing
         End If
 

@@ -88,7 +88,11 @@ Public Class frmEnterMultiplePositions
                     _PositionNumbers(j) = sTemp.PadLeft(6, "0"c)
 
                 Catch ex As Exception
-
+                    ' A number that could not be checked is not passed: the dialog stays open.
+                    MessageBox.Show(ex.Message, TELTANORGlobal.ApplicationFriendlyName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    _PositionNumbers = Nothing
+                    Enabled = True
+                    Exit Sub
                 End Try
             Next
         Catch ex As Exception

@@ -273,7 +273,7 @@ Partial Public Class frmMain
                                     ' positions 11 to 20 of the entry are skipped. The arrays were
                                     ' reset to one empty element at status 01, and _RecordPointer
                                     ' starts at -1 so the first entry overwrites index 0.
-                                    For lngTemps = 0 To lngNumber_of_Records
+                                    For lngTemps = 1 To lngNumber_of_Records
                                         _RecordPointer += 1
                                         ReDim Preserve _POQuickViewText(_RecordPointer)
                                         _POQuickViewText(_RecordPointer).Type = Mid(strInfo, lngTempm, 2)

@@ -135,7 +135,7 @@ Partial Public Class frmMain
             AttachmentsManager.LaunchAttachmentTool(atType, strLoginId, strYear, strDocNo)
             AttachmentsManager.GetAttachmentsList(atType, strLoginId, strYear, strDocNo)
         Catch ex As Exception
-
+            DisplayStatus(ex.Message)
         End Try
     End Sub
 

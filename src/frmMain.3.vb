@@ -44,6 +44,7 @@ Partial Public Class frmMain
             MsgBox("You do not have security access to this application.")
             CloseProgress()
             Me.Close()
+            Exit Sub
         End If
 
         CloseProgress()
@@ -661,7 +662,7 @@ Partial Public Class frmMain
         _USERSEC_PXENCD.Initialize()
         _UsersecRQRQMG.Initialize()
         Dim access As Boolean = False
-        TabControl1.TabIndex = UserSecurityManager.USERSEC_HRWFQM.DefaultTab
+        TabControl1.SelectedIndex = UserSecurityManager.USERSEC_HRWFQM.DefaultTab
         TabControl1.TabPages.Remove(TabPOCOQueue)
         TabControl1.TabPages.Remove(TabFinQueue)
 

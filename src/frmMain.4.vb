@@ -129,6 +129,7 @@ Partial Public Class frmMain
                         Try
                             Dim frmNotesYN As New frmApprovalNotesHRWF()
                             frmNotesYN.ShowDialog(Me)
+                            frmNotesYN.Dispose()
 
                         Catch ex As Exception
 
@@ -149,6 +150,7 @@ Partial Public Class frmMain
 
 
                             _frmNotes2.ShowDialog()
+                            _frmNotes2.Dispose()
                             Dim errorstring As String = ""
                             Dim ListofHrTextRequestsDto As List(Of TELTANORNetRestClients.DTO.HRSPay.Hrrq.HRRQHrTextRequestsDto) = Nothing
                             ' The request number is padded the same way as for the notes form, so
@@ -167,8 +169,7 @@ Partial Public Class frmMain
 
 
                         Catch ex As Exception
-
-
+                            DisplayStatus(ex.Message)
                         End Try
                         Exit Sub
                     ' Both extra-data columns route here and always exit, so clicking them never

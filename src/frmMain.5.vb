@@ -100,6 +100,7 @@ Partial Public Class frmMain
                         mnuAttachText.Tag = iCtr.ToString
                         mnuAttachText.Name = strMNUName
                     Next
+                    _LastLoaded2ReqHRWF = QueueSelectedHRWF
 
                 Catch ex As Exception
                 End Try
@@ -130,9 +131,10 @@ Partial Public Class frmMain
                     enumFunctionType = WCFServices.Wrappers.MarshallerObjects.AttachmentDocType.HRMaint3
             End Select
 
-            AttachmentsManager.DisplayAttachment(enumFunctionType, TELTANORNetBase.TELTANORClass.UserDiNo, TELTANORNetBase.TELTANORClass.UserYear, QueueSelectedHRWF, CInt(mnuAttachText.Tag))
+            AttachmentsManager.DisplayAttachment(enumFunctionType, TELTANORNetBase.TELTANORClass.UserDiNo, QueueSelectedHRWFYear, QueueSelectedHRWF, CInt(mnuAttachText.Tag))
 
         Catch ex As Exception
+            DisplayStatus(ex.Message)
         End Try
     End Sub
     Private Sub ContextMenu2_Opening(sender As Object, e As CancelEventArgs) Handles ContextMenu2.Opening
@@ -205,13 +207,14 @@ Partial Public Class frmMain
             End If
 
         Catch ex As Exception
+            DisplayStatus(ex.Message)
         End Try
 
     End Sub
     Private Sub mnuView_Click(sender As Object, e As EventArgs) Handles cmnuView.Click, mnuView.Click, tsbView.Click, tsbPOQuickView.Click, mnuPOQuickView.Click, cmnuViewHRWF.Click
+        If Cursor = Cursors.WaitCursor Then Exit Sub
         Try
             Dim boolIsHrwf As Boolean = False
-            If Cursor = Cursors.WaitCursor Then Exit Sub
             Cursor = Cursors.WaitCursor
             ' On the requisition tab the PO quick view is shown. On the HR tab the request detail
             ' is loaded into _dtHRWFFieldData and shown in a grid. Other tabs do nothing.

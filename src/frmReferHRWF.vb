@@ -593,6 +593,8 @@ Public Class frmReferHRWF
         Dim size As SizeF = e.Graphics.MeasureString(message, _tslEmployee.Font)
         Dim x As Single = 5
         e.Graphics.DrawString(message, _tslEmployee.Font, toolStripForeColorBrush, x, (_tslEmployee.ContentRectangle.Height - size.Height) / 2)
+        toolStripBackColorBrush.Dispose()
+        toolStripForeColorBrush.Dispose()
         x = x + size.Width + 5
 
         Dim windowtext As String
@@ -783,7 +785,7 @@ Public Class frmReferHRWF
                 Next
 
             Catch ex As Exception
-
+                DisplayStatus(ex.Message)
             End Try
 
             Return ""

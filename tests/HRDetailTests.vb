@@ -169,6 +169,7 @@ Public Class HRDetailTests
         DisposeMain(f)
     End Sub
 
+    ''' <summary>The attachment opened from the list is looked up under the request's year (2026), as the list was, not the user's (26).</summary>
     <Fact>
     Public Sub AttachmentsAreListedAndOneOpens()
         Dim f = StartMain()

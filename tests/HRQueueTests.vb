@@ -117,7 +117,8 @@ Public Class HRQueueTests
 
     ''' <summary>
     ''' At the end of its route a request needs its positions first: cancelled, nothing is approved; an existing
-    ''' number is refused, also typed without its zeros; a row ticked before it does not pass it by.
+    ''' number is refused, also typed without its zeros, and none is passed unchecked; a row ticked before it does not
+    ''' pass it by.
     ''' </summary>
     <Fact>
     Public Sub EndOfRouteApprovalCreatesPositions()
@@ -127,13 +128,19 @@ Public Class HRQueueTests
         Click(f, f.tsbApprove)
         Assert.Equal("POSCTL", Cell(f, "QueueName", "1003"))
 
-        Dim description As String = Nothing, refused As Func(Of String) = Nothing
+        Dim description As String = Nothing, refused As Func(Of String) = Nothing, unchecked As Func(Of String) = Nothing
         WhenShown(Of frmDAPMF)(Sub(d)
                                    description = d.txtDescription.Text
                                    d.numPositions.Value = 2
                                    WhenShown(Of frmEnterMultiplePositions)(Sub(p)
                                                                                p.grdMain.SetCellValue(1, 0, "3104")
                                                                                p.grdMain.SetCellValue(1, 1, "100310")
+                                                                               ' The position check cannot reach the server: the dialog says so and stays open.
+                                                                               Dim port = TELTANORClass.WebApiPort
+                                                                               TELTANORClass.WebApiPort = FreePort()
+                                                                               unchecked = WhenMessageBox()
+                                                                               p.btnOK.PerformClick()
+                                                                               TELTANORClass.WebApiPort = port
                                                                                refused = WhenMessageBox()
                                                                                p.btnOK.PerformClick()
                                                                                p.grdMain.SetCellValue(1, 0, "100311")
@@ -146,6 +153,7 @@ Public Class HRQueueTests
         Tick(f, "1001")
         Click(f, f.tsbApprove)
         Assert.Equal("Library technician position", description)
+        Assert.False(String.IsNullOrEmpty(unchecked()))
         Assert.Equal("The position number entered (3104) already exists.", refused())
         Assert.True(GlobalServerCalls.PositionExists("01", "26", "100310"))
         Assert.True(GlobalServerCalls.PositionExists("01", "26", "100311"))

@@ -98,6 +98,8 @@ Public Class StartTests
         Assert.Equal("You do not have security access to this application.", message())
         Assert.True(began())
         Assert.Empty(TabNames(f))
+        ' Load goes no further: no grid is laid out.
+        Assert.Equal(0, f.grdHRWFQueueResults.ColumnCount)
         TELTANORClass.TELTANORCloseQCC()
         DisposeMain(f)
     End Sub

@@ -391,10 +391,11 @@ Public Class StandInServer
                 Return NotesOf(P(4), P(5)).Select(AddressOf NoteDto).ToList()
             Case "svc/attachments"
                 Dim kind = If(IsNumeric(P(2)), "HR", P(2).ToUpperInvariant())
-                ' An HR request's attachments answer only the doc type of its function type, and are listed under that code.
+                ' An HR request's attachments answer only the doc type of its function type and the request's year
+                ' (every HR request is of the district's full year), and are listed under that code.
                 Dim code As String = P(2)
                 If kind = "HR" AndAlso Not HrFunctionTypes.TryGetValue(P(2), code) Then code = ""
-                Dim asked = Function(a As Attachment) kind <> "HR" OrElse _data.HrRequests.Any(Function(r) N(r.WfReqNo) = N(a.DocNo) AndAlso r.FunctionType = code)
+                Dim asked = Function(a As Attachment) kind <> "HR" OrElse (P(4) = _data.District.FullYear AndAlso _data.HrRequests.Any(Function(r) N(r.WfReqNo) = N(a.DocNo) AndAlso r.FunctionType = code))
                 ' A "*REQ" or "*PO" attachment (one of the traditional documents) keeps its own doc type.
                 Return _data.Attachments.Where(Function(a) a.DocType.TrimStart("*"c) = kind AndAlso N(a.DocNo) = N(P(5)) AndAlso asked(a)).Select(Function(a) New With {.DocType = If(a.DocType.StartsWith("*"), a.DocType, code), a.Description, a.FileName,
                                                                                                                                    .Content = Convert.ToBase64String(Encoding.UTF8.GetBytes(a.Text))}).ToList()

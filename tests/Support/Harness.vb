@@ -19,7 +19,7 @@ Public Module Harness
     Private ReadOnly _answers As New List(Of Windows.Forms.Timer)
     Public DataFolder As String
 
-    Private Function FreePort() As Integer
+    Public Function FreePort() As Integer
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start()
         Dim port = CType(l.LocalEndpoint, IPEndPoint).Port
