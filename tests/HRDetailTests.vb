@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports MideNor
 Imports TELTANORSystem
 
-''' <summary>Jobs 12 to 20: refer, reroute, view, request data, show, approval notes, HR notes, attachments, inspect.</summary>
+''' <summary>Refer, reroute, view, request data, show, approval notes, HR notes, attachments, inspect.</summary>
 Public Class HRDetailTests
 
     Private Function GridText(g As DataGridView) As String

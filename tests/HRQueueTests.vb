@@ -5,7 +5,7 @@ Imports TELTANORSystem.TELTANORNetBase
 Imports TELTANORNetRestClients
 Imports TELTANORNetRestClients.DTO.HRSPay
 
-''' <summary>Jobs 7 to 11: the HR queue list, its filters and settings, approve, approve with note.</summary>
+''' <summary>The HR queue list, its filters and settings, approve, approve with note.</summary>
 Public Class HRQueueTests
 
     ''' <summary>The requests the grid shows, in request number order.</summary>

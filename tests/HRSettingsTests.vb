@@ -1,6 +1,6 @@
 Imports MideNor
 
-''' <summary>Job 9: the HR queue settings dialog stores the age ranges and the display mode on OK only.</summary>
+''' <summary>The HR queue settings dialog stores the age ranges and the display mode on OK only.</summary>
 Public Class HRSettingsTests
 
     ''' <summary>

@@ -3,7 +3,7 @@ Imports MideNor
 Imports Newtonsoft.Json.Linq
 Imports TELTANORSystem.TELTANORNetBase
 
-''' <summary>Job 38: master-file records and their security read from fixed-width strings.</summary>
+''' <summary>Master-file records and their security read from fixed-width strings.</summary>
 Public Class MasterfileTests
 
     ''' <summary>A master-file record: type, security ID, description, version, then the three categories.</summary>

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports MideNor
 Imports TELTANORSystem
 
-''' <summary>Jobs 30 to 35: inspect, PO quick view and its settings, show, requisition notes, approval notes, attachments.</summary>
+''' <summary>Inspect, PO quick view and its settings, show, requisition notes, approval notes, attachments.</summary>
 Public Class ReqDetailTests
 
     Private Sub MakeCurrent(f As frmMain, req As String)

@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports MideNor
 
-''' <summary>Jobs 21 to 25 and 36: the requisition queue, its approvals and PO assignment.</summary>
+''' <summary>The requisition queue, its approvals and PO assignment.</summary>
 Public Class ReqQueueTests
     Implements IDisposable
 

@@ -1,6 +1,6 @@
 Imports MideNor
 
-''' <summary>Jobs 26 to 29 and 37: refer, reroute, repair route, set absence, superuser.</summary>
+''' <summary>Refer, reroute, repair route, set absence, superuser.</summary>
 Public Class ReqRoutingTests
     Implements IDisposable
 

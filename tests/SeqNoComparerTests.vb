@@ -1,6 +1,6 @@
 Imports MideNor
 
-''' <summary>Job 39: history entries ordered by numeric sequence number.</summary>
+''' <summary>History entries ordered by numeric sequence number.</summary>
 Public Class SeqNoComparerTests
 
     Private Function Entry(seq As String) As ChangeOrder.HistoryData

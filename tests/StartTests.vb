@@ -6,7 +6,7 @@ Imports TELTANORNetRestClients.DTO.HRSPay
 Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
 Imports TELTANORSystem.TELTANORNetBase
 
-''' <summary>Jobs 1 to 6: start, refresh, grid output, print screen, settings, about/status/exit.</summary>
+''' <summary>Start, refresh, grid output, print screen, settings, about/status/exit.</summary>
 Public Class StartTests
 
     Private Function TabNames(f As frmMain) As String()
