@@ -65,7 +65,7 @@ Partial Public Class frmMain
         For intRowIndex = 0 To grdQueueResults.RowCount - 1
             ' Only checked rows whose PO assign flag is "P" go through approval here; the first
             ' failed update stops the whole routine.
-            If (CBool(grdQueueResults.GetCellValue(0, intRowIndex))) Then
+            If (CBool(grdQueueResults.GetCellValue(CCheckbox, intRowIndex))) Then
                 grdQueueResults.GoToRow(intRowIndex)
                 If CanApproveThisReq() = False Then Exit Sub
                 If QueuePOAssignFlag = "P" Then
@@ -180,7 +180,7 @@ Partial Public Class frmMain
 
                 _ApprovedPOs(intAppPONums).PONum = _AssignedPO
                 ' Column 2 holds the requisition number, and RowIndex is the row being processed.
-                _ApprovedPOs(intAppPONums).ReqNum = CStr(grdQueueResults(2, grdQueueResults.RowIndex).Value)
+                _ApprovedPOs(intAppPONums).ReqNum = CStr(grdQueueResults(CReqNumber, grdQueueResults.RowIndex).Value)
                 _ApprovedPOs(intAppPONums).AppDate = Now
             End If
 
@@ -269,10 +269,10 @@ Partial Public Class frmMain
                     Dim strButton1 As String = "Change"
                     Dim strButton2 As String = "Approve"
                     Dim strButton3 As String = "Cancel"
-                    Dim frmInsuff As New frmCustomMessage(strTitle, strInfoLabel, strButton1, strButton2, strButton3)
+                    Dim frmMustChange As New frmCustomMessage(strTitle, strInfoLabel, strButton1, strButton2, strButton3)
                     Try
-                        frmInsuff.ShowDialog()
-                        mResulting = frmInsuff.CustomResult
+                        frmMustChange.ShowDialog()
+                        mResulting = frmMustChange.CustomResult
 
                     Catch ex As Exception
 
@@ -413,7 +413,7 @@ Partial Public Class frmMain
             End If
 
             _ApprovedPOs(intAppPONums).PONum = _AssignedPO
-            _ApprovedPOs(intAppPONums).ReqNum = CStr(grdQueueResults(2, grdQueueResults.RowIndex).Value)
+            _ApprovedPOs(intAppPONums).ReqNum = CStr(grdQueueResults(CReqNumber, grdQueueResults.RowIndex).Value)
             _ApprovedPOs(intAppPONums).AppDate = Now
         End If
 
@@ -539,58 +539,58 @@ Partial Public Class frmMain
                     Try
                         grdQueueResults.AddRow()
 
-                        grdQueueResults.SetCellValue(1, i, _QueueResults(i).Series.Trim) '               01       CHAR(20)   NOT NULL,
-                        grdQueueResults.SetCellValue(2, i, _QueueResults(i).ReqNumber.Trim) '            02       CHAR(10)   NOT NULL,
-                        grdQueueResults.SetCellValue(3, i, _QueueResults(i).VendorName.Trim) '           03       CHAR(30)   NOT NULL,
-                        grdQueueResults.SetCellValue(4, i, _QueueResults(i).Amount.Trim) '               04       DEC(13,2)  NOT NULL,
-                        grdQueueResults.SetCellValue(5, i, _QueueResults(i).DateAdded.Trim) '            05       DATE       NOT NULL,
-                        grdQueueResults.SetCellValue(6, i, _QueueResults(i).DeliveryDate.Trim) '         06       DATE       NOT NULL,
-                        grdQueueResults.SetCellValue(7, i, _QueueResults(i).SubmittedUser.Trim) '        07       CHAR(12)   NOT NULL,
-                        grdQueueResults.SetCellValue(8, i, _QueueResults(i).SiteCode.Trim) '             08       CHAR(09)   NOT NULL,
-                        grdQueueResults.SetCellValue(9, i, _QueueResults(i).Commodity.Trim) '            09       CHAR(04)   NOT NULL,
-                        grdQueueResults.SetCellValue(10, i, _QueueResults(i).POAssignFlag.Trim) '        10       CHAR(01)   NOT NULL,
+                        grdQueueResults.SetCellValue(CSeries, i, _QueueResults(i).Series.Trim) '               01       CHAR(20)   NOT NULL,
+                        grdQueueResults.SetCellValue(CReqNumber, i, _QueueResults(i).ReqNumber.Trim) '            02       CHAR(10)   NOT NULL,
+                        grdQueueResults.SetCellValue(CVendorName, i, _QueueResults(i).VendorName.Trim) '           03       CHAR(30)   NOT NULL,
+                        grdQueueResults.SetCellValue(CAmount, i, _QueueResults(i).Amount.Trim) '               04       DEC(13,2)  NOT NULL,
+                        grdQueueResults.SetCellValue(CDateAdded, i, _QueueResults(i).DateAdded.Trim) '            05       DATE       NOT NULL,
+                        grdQueueResults.SetCellValue(CDeliveryDate, i, _QueueResults(i).DeliveryDate.Trim) '         06       DATE       NOT NULL,
+                        grdQueueResults.SetCellValue(CSubmittedUser, i, _QueueResults(i).SubmittedUser.Trim) '        07       CHAR(12)   NOT NULL,
+                        grdQueueResults.SetCellValue(CSiteCode, i, _QueueResults(i).SiteCode.Trim) '             08       CHAR(09)   NOT NULL,
+                        grdQueueResults.SetCellValue(CCommodity, i, _QueueResults(i).Commodity.Trim) '            09       CHAR(04)   NOT NULL,
+                        grdQueueResults.SetCellValue(CPOAssignFlag, i, _QueueResults(i).POAssignFlag.Trim) '        10       CHAR(01)   NOT NULL,
 
                         ' Holds the text "Yes" or "No" for the flag columns, not a Boolean.
-                        Dim booFirstCall As String = ""
+                        Dim strYesNo As String = ""
                         If _QueueResults(i).NotesPresent.Trim = "Y" Then
-                            booFirstCall = "Yes"
+                            strYesNo = "Yes"
                         Else
-                            booFirstCall = "No"
+                            strYesNo = "No"
                         End If
-                        grdQueueResults.SetCellValue(11, i, booFirstCall) '    11       CHAR(03)   NOT NULL,
+                        grdQueueResults.SetCellValue(CAppNotesPresent, i, strYesNo) '    11       CHAR(03)   NOT NULL,
                         With Me.grdQueueResults.Rows(i)
                             'Underline the text.
-                            .Cells(11).Style.Font = New Drawing.Font("Tahoma", 8.25F, Drawing.FontStyle.Underline, Drawing.GraphicsUnit.Point, CType(0, Byte))
-                            .Cells(11).Style.ForeColor = Color.Blue
+                            .Cells(CAppNotesPresent).Style.Font = New Drawing.Font("Tahoma", 8.25F, Drawing.FontStyle.Underline, Drawing.GraphicsUnit.Point, CType(0, Byte))
+                            .Cells(CAppNotesPresent).Style.ForeColor = Color.Blue
                         End With
 
                         If _QueueResults(i).HasRQNote = True Then '             12        CHAR(03)   NOT NULL,
-                            booFirstCall = "Yes"
+                            strYesNo = "Yes"
                         Else
-                            booFirstCall = "No"
+                            strYesNo = "No"
                         End If
-                        grdQueueResults.SetCellValue(12, i, booFirstCall)
+                        grdQueueResults.SetCellValue(CRQNotePresent, i, strYesNo)
                         With Me.grdQueueResults.Rows(i)
                             'Underline the text.
-                            .Cells(12).Style.Font = New Drawing.Font("Tahoma", 8.25F, Drawing.FontStyle.Underline, Drawing.GraphicsUnit.Point, CType(0, Byte))
-                            .Cells(12).Style.ForeColor = Color.Blue
+                            .Cells(CRQNotePresent).Style.Font = New Drawing.Font("Tahoma", 8.25F, Drawing.FontStyle.Underline, Drawing.GraphicsUnit.Point, CType(0, Byte))
+                            .Cells(CRQNotePresent).Style.ForeColor = Color.Blue
                         End With
 
                         If _QueueResults(i).AttachmentPresent = True Then ' 13        CHAR(03)   NOT NULL,
-                            booFirstCall = "Yes"
+                            strYesNo = "Yes"
                         Else
-                            booFirstCall = "No"
+                            strYesNo = "No"
                         End If
-                        grdQueueResults.SetCellValue(13, i, booFirstCall)
+                        grdQueueResults.SetCellValue(CATPresent, i, strYesNo)
                         With Me.grdQueueResults.Rows(i)
                             'Underline the text.
-                            .Cells(13).Style.Font = New Drawing.Font("Tahoma", 8.25F, Drawing.FontStyle.Underline, Drawing.GraphicsUnit.Point, CType(0, Byte))
-                            .Cells(13).Style.ForeColor = Color.Blue
+                            .Cells(CATPresent).Style.Font = New Drawing.Font("Tahoma", 8.25F, Drawing.FontStyle.Underline, Drawing.GraphicsUnit.Point, CType(0, Byte))
+                            .Cells(CATPresent).Style.ForeColor = Color.Blue
                         End With
 
-                        grdQueueResults.SetCellValue(14, i, _QueueResults(i).QueueSeqNo.Trim) '          14       INTEGER    NOT NULL,
-                        grdQueueResults.SetCellValue(15, i, _QueueResults(i).RoutingSeqSuf.Trim) '       15       SMALLINT   NOT NULL,
-                        grdQueueResults.SetCellValue(16, i, _QueueResults(i).ReferredFlag.Trim) '        16       CHAR(01)   NOT NULL,
+                        grdQueueResults.SetCellValue(CQueueSeqNo, i, _QueueResults(i).QueueSeqNo.Trim) '          14       INTEGER    NOT NULL,
+                        grdQueueResults.SetCellValue(CRoutingSeqSuf, i, _QueueResults(i).RoutingSeqSuf.Trim) '       15       SMALLINT   NOT NULL,
+                        grdQueueResults.SetCellValue(CReferredFlag, i, _QueueResults(i).ReferredFlag.Trim) '        16       CHAR(01)   NOT NULL,
                         Try
                             If Not IsNothing(_QueueLegend) Then
                                 For j As Integer = 0 To UBound(_QueueLegend)
@@ -599,7 +599,7 @@ Partial Public Class frmMain
                                         ' based on the _QueueLegend.SequenceNumber in the Queue results.
                                         'Mantis-841
                                         If _QueueLegend(j).SequenceNumber.Trim = _QueueResults(i).QueueSeqNo.Trim Then
-                                            grdQueueResults.SetCellValue(17, i, _QueueLegend(j).Name.Trim) '          17       CHAR(40)   NOT NULL,
+                                            grdQueueResults.SetCellValue(CQueueName, i, _QueueLegend(j).Name.Trim) '          17       CHAR(40)   NOT NULL,
                                         End If
                                     Catch ex As Exception
 
@@ -614,22 +614,22 @@ Partial Public Class frmMain
                             If _QueueResults(i).ReferedBackMode = True Then
                                 ' ApproveReqs compares column 18 against this exact text to force
                                 ' a change or a note, so edit both places together.
-                                grdQueueResults.SetCellValue(18, i, "Must change or approve with note.")
+                                grdQueueResults.SetCellValue(CNotes, i, "Must change or approve with note.")
                             End If
                         End If
-                        grdQueueResults.SetCellValue(19, i, _QueueResults(i).ReqWithoutAccts) 'AIM#63
+                        grdQueueResults.SetCellValue(CReqWithoutAccts, i, _QueueResults(i).ReqWithoutAccts) 'AIM#63
                         'Mantis#344 Begin
-                        grdQueueResults.SetCellValue(20, i, _QueueResults(i).CanApproveWOAccts)
+                        grdQueueResults.SetCellValue(CCanApproveWOAccts, i, _QueueResults(i).CanApproveWOAccts)
                         'Mantis#344 End
-                        grdQueueResults.SetCellValue(21, i, _QueueResults(i).RQARDate)
-                        grdQueueResults.SetCellValue(22, i, _QueueResults(i).POType)
+                        grdQueueResults.SetCellValue(CRQARDate, i, _QueueResults(i).RQARDate)
+                        grdQueueResults.SetCellValue(CPOType, i, _QueueResults(i).POType)
                     Catch ex As Exception
                     End Try
 
                 Next i
                 Try
                     ' Sorted on the requisition number column, then the first row is made current.
-                    grdQueueResults.SortByColumn(2, SortOrder.None)
+                    grdQueueResults.SortByColumn(CReqNumber, SortOrder.None)
                     grdQueueResults.GoToRow(0)
                 Catch ex As Exception
 

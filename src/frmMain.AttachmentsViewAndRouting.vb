@@ -226,8 +226,8 @@ Partial Public Class frmMain
             End Select
             If boolIsHrwf Then
                 BuildViewDatatable()
-                Dim colwidth() As String = New String() {CHRWFReqID}
-                Dim frm As New frmQuickPeekGrid("HRWF", "HR Request", grdHRWFQueueResults(CHRWFReqNo, grdHRWFQueueResults.RowIndex).Value.ToString, _dtHRWFFieldData, CHRWFReqID, colwidth)
+                Dim hiddenCols() As String = New String() {CHRWFReqID}
+                Dim frm As New frmQuickPeekGrid("HRWF", "HR Request", grdHRWFQueueResults(CHRWFReqNo, grdHRWFQueueResults.RowIndex).Value.ToString, _dtHRWFFieldData, CHRWFReqID, hiddenCols)
                 frm.ShowDialog()
             End If
         Catch ex As Exception
@@ -434,7 +434,7 @@ Partial Public Class frmMain
             ' row.
             ValidateChildren()
             For RowCount As Integer = 0 To grdQueueResults.RowCount - 1
-                grdQueueResults.SetCellValue(0, RowCount, True)
+                grdQueueResults.SetCellValue(CCheckbox, RowCount, True)
             Next
         Catch ex As Exception
         End Try
@@ -447,7 +447,7 @@ Partial Public Class frmMain
         Try
             ValidateChildren()
             For RowCount As Integer = 0 To grdQueueResults.RowCount - 1
-                grdQueueResults.SetCellValue(0, RowCount, False)
+                grdQueueResults.SetCellValue(CCheckbox, RowCount, False)
             Next
         Catch ex As Exception
         End Try

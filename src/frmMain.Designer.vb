@@ -166,7 +166,7 @@ Partial Class frmMain
         '
         Me.mnuUserSecurity.Name = "mnuUserSecurity"
         Me.mnuUserSecurity.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.U), System.Windows.Forms.Keys)
-        Me.mnuUserSecurity.Size = New System.Drawing.Size(184, CPOType)
+        Me.mnuUserSecurity.Size = New System.Drawing.Size(184, 22)
         Me.mnuUserSecurity.Text = "User Security"
         '
         'tsbPrintScreen
@@ -220,7 +220,7 @@ Partial Class frmMain
         Me.Panel1.MinimumSize = New System.Drawing.Size(694, 547)
         Me.Panel1.Name = "Panel1"
         Me.Panel1.Size = New System.Drawing.Size(1042, 591)
-        Me.Panel1.TabIndex = CQueueName
+        Me.Panel1.TabIndex = 17
         '
         'TabControl1
         '
@@ -231,7 +231,7 @@ Partial Class frmMain
         Me.TabControl1.Controls.Add(Me.TabReqQueue)
         Me.TabControl1.Controls.Add(Me.TabFinQueue)
         Me.TabControl1.Controls.Add(Me.TabPOCOQueue)
-        Me.TabControl1.Location = New System.Drawing.Point(CRQNotePresent, 3)
+        Me.TabControl1.Location = New System.Drawing.Point(12, 3)
         Me.TabControl1.Name = "TabControl1"
         Me.TabControl1.SelectedIndex = 0
         Me.TabControl1.Size = New System.Drawing.Size(1018, 585)
@@ -242,7 +242,7 @@ Partial Class frmMain
         Me.TabHRQueue.Controls.Add(Me.Panel4)
         Me.TabHRQueue.Controls.Add(Me.Panel3)
         Me.TabHRQueue.Controls.Add(Me.Panel2)
-        Me.TabHRQueue.Location = New System.Drawing.Point(4, CPOType)
+        Me.TabHRQueue.Location = New System.Drawing.Point(4, 22)
         Me.TabHRQueue.Name = "TabHRQueue"
         Me.TabHRQueue.Padding = New System.Windows.Forms.Padding(3)
         Me.TabHRQueue.Size = New System.Drawing.Size(1010, 559)
@@ -278,7 +278,7 @@ Partial Class frmMain
         Me.btnClearFilters.Location = New System.Drawing.Point(792, 7)
         Me.btnClearFilters.Name = "btnClearFilters"
         Me.btnClearFilters.Size = New System.Drawing.Size(95, 25)
-        Me.btnClearFilters.TabIndex = CPOType
+        Me.btnClearFilters.TabIndex = 22
         Me.btnClearFilters.Text = "Clear Filters"
         Me.btnClearFilters.UseVisualStyleBackColor = True
         '
@@ -305,7 +305,7 @@ Partial Class frmMain
         Me.Label9.Location = New System.Drawing.Point(355, 37)
         Me.Label9.Name = "Label9"
         Me.Label9.Size = New System.Drawing.Size(59, 13)
-        Me.Label9.TabIndex = CReqWithoutAccts
+        Me.Label9.TabIndex = 19
         Me.Label9.Text = "Requestor:"
         '
         'qcmbRequestor
@@ -314,15 +314,15 @@ Partial Class frmMain
         Me.qcmbRequestor.Location = New System.Drawing.Point(420, 34)
         Me.qcmbRequestor.Name = "qcmbRequestor"
         Me.qcmbRequestor.Size = New System.Drawing.Size(121, 21)
-        Me.qcmbRequestor.TabIndex = CNotes
+        Me.qcmbRequestor.TabIndex = 18
         '
         'Label7
         '
         Me.Label7.AutoSize = True
-        Me.Label7.Location = New System.Drawing.Point(581, CPOAssignFlag)
+        Me.Label7.Location = New System.Drawing.Point(581, 10)
         Me.Label7.Name = "Label7"
         Me.Label7.Size = New System.Drawing.Size(29, 13)
-        Me.Label7.TabIndex = CQueueName
+        Me.Label7.TabIndex = 17
         Me.Label7.Text = "Age:"
         '
         'qcmbAge
@@ -336,7 +336,7 @@ Partial Class frmMain
         'Label6
         '
         Me.Label6.AutoSize = True
-        Me.Label6.Location = New System.Drawing.Point(13, CPOAssignFlag)
+        Me.Label6.Location = New System.Drawing.Point(13, 10)
         Me.Label6.Name = "Label6"
         Me.Label6.Size = New System.Drawing.Size(106, 13)
         Me.Label6.TabIndex = 15
@@ -356,7 +356,7 @@ Partial Class frmMain
         'Label5
         '
         Me.Label5.AutoSize = True
-        Me.Label5.Location = New System.Drawing.Point(317, CPOAssignFlag)
+        Me.Label5.Location = New System.Drawing.Point(317, 10)
         Me.Label5.Name = "Label5"
         Me.Label5.Size = New System.Drawing.Size(37, 13)
         Me.Label5.TabIndex = 13
@@ -365,10 +365,10 @@ Partial Class frmMain
         'Label8
         '
         Me.Label8.AutoSize = True
-        Me.Label8.Location = New System.Drawing.Point(363, CPOAssignFlag)
+        Me.Label8.Location = New System.Drawing.Point(363, 10)
         Me.Label8.Name = "Label8"
         Me.Label8.Size = New System.Drawing.Size(51, 13)
-        Me.Label8.TabIndex = CRQNotePresent
+        Me.Label8.TabIndex = 12
         Me.Label8.Text = "Function:"
         '
         'qcmbFunction
@@ -377,7 +377,7 @@ Partial Class frmMain
         Me.qcmbFunction.Location = New System.Drawing.Point(420, 7)
         Me.qcmbFunction.Name = "qcmbFunction"
         Me.qcmbFunction.Size = New System.Drawing.Size(121, 21)
-        Me.qcmbFunction.TabIndex = CAppNotesPresent
+        Me.qcmbFunction.TabIndex = 11
         '
         'Panel3
         '
@@ -536,7 +536,7 @@ Partial Class frmMain
         DataGridViewCellStyle64.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle64.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.grdHRWFQueueResults.RowHeadersDefaultCellStyle = DataGridViewCellStyle64
-        Me.grdHRWFQueueResults.RowHeight = CPOType
+        Me.grdHRWFQueueResults.RowHeight = 22
         Me.grdHRWFQueueResults.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdHRWFQueueResults.Size = New System.Drawing.Size(1003, 447)
         Me.grdHRWFQueueResults.SmartCombo = False
@@ -552,82 +552,82 @@ Partial Class frmMain
         'cmnuApproveHRWF
         '
         Me.cmnuApproveHRWF.Name = "cmnuApproveHRWF"
-        Me.cmnuApproveHRWF.Size = New System.Drawing.Size(180, CPOType)
+        Me.cmnuApproveHRWF.Size = New System.Drawing.Size(180, 22)
         Me.cmnuApproveHRWF.Text = "Approve"
         '
         'cmnuApproveWithNoteHRWF
         '
         Me.cmnuApproveWithNoteHRWF.Name = "cmnuApproveWithNoteHRWF"
-        Me.cmnuApproveWithNoteHRWF.Size = New System.Drawing.Size(180, CPOType)
+        Me.cmnuApproveWithNoteHRWF.Size = New System.Drawing.Size(180, 22)
         Me.cmnuApproveWithNoteHRWF.Text = "Approve with note"
         '
         'cmnuReferHRWF
         '
         Me.cmnuReferHRWF.Name = "cmnuReferHRWF"
-        Me.cmnuReferHRWF.Size = New System.Drawing.Size(180, CPOType)
+        Me.cmnuReferHRWF.Size = New System.Drawing.Size(180, 22)
         Me.cmnuReferHRWF.Text = "Refer"
         '
         'cmnuReRouteHRWF
         '
         Me.cmnuReRouteHRWF.Name = "cmnuReRouteHRWF"
-        Me.cmnuReRouteHRWF.Size = New System.Drawing.Size(180, CPOType)
+        Me.cmnuReRouteHRWF.Size = New System.Drawing.Size(180, 22)
         Me.cmnuReRouteHRWF.Text = "Re Route"
         '
         'cmnuInspect3
         '
         Me.cmnuInspect3.Name = "cmnuInspect3"
-        Me.cmnuInspect3.Size = New System.Drawing.Size(180, CPOType)
+        Me.cmnuInspect3.Size = New System.Drawing.Size(180, 22)
         Me.cmnuInspect3.Text = "Inspect"
         '
         'cmnuViewHRWF
         '
         Me.cmnuViewHRWF.Name = "cmnuViewHRWF"
-        Me.cmnuViewHRWF.Size = New System.Drawing.Size(180, CPOType)
+        Me.cmnuViewHRWF.Size = New System.Drawing.Size(180, 22)
         Me.cmnuViewHRWF.Text = "View"
         '
         'cmnuFinalizeRequest
         '
         Me.cmnuFinalizeRequest.Name = "cmnuFinalizeRequest"
-        Me.cmnuFinalizeRequest.Size = New System.Drawing.Size(180, CPOType)
+        Me.cmnuFinalizeRequest.Size = New System.Drawing.Size(180, 22)
         Me.cmnuFinalizeRequest.Text = "Finalize Request"
         '
         'cmnuShow2HRWF
         '
         Me.cmnuShow2HRWF.Name = "cmnuShow2HRWF"
-        Me.cmnuShow2HRWF.Size = New System.Drawing.Size(180, CPOType)
+        Me.cmnuShow2HRWF.Size = New System.Drawing.Size(180, 22)
         Me.cmnuShow2HRWF.Text = "Show"
         '
         'ToolStripMenuItem10
         '
         Me.ToolStripMenuItem10.Enabled = False
         Me.ToolStripMenuItem10.Name = "ToolStripMenuItem10"
-        Me.ToolStripMenuItem10.Size = New System.Drawing.Size(180, CPOType)
+        Me.ToolStripMenuItem10.Size = New System.Drawing.Size(180, 22)
         Me.ToolStripMenuItem10.Text = "Cancel"
         '
         'cmnuNotes2HRWF
         '
         Me.cmnuNotes2HRWF.Name = "cmnuNotes2HRWF"
-        Me.cmnuNotes2HRWF.Size = New System.Drawing.Size(180, CPOType)
+        Me.cmnuNotes2HRWF.Size = New System.Drawing.Size(180, 22)
         Me.cmnuNotes2HRWF.Text = "Notes"
         '
         'cmnuAttachments2HRWF
         '
         Me.cmnuAttachments2HRWF.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuRefreshList1HRWF})
         Me.cmnuAttachments2HRWF.Name = "cmnuAttachments2HRWF"
-        Me.cmnuAttachments2HRWF.Size = New System.Drawing.Size(180, CPOType)
+        Me.cmnuAttachments2HRWF.Size = New System.Drawing.Size(180, 22)
         Me.cmnuAttachments2HRWF.Text = CHRWFAttachments
         '
         'mnuRefreshList1HRWF
         '
         Me.mnuRefreshList1HRWF.Name = "mnuRefreshList1HRWF"
-        Me.mnuRefreshList1HRWF.Size = New System.Drawing.Size(134, CPOType)
+        Me.mnuRefreshList1HRWF.Size = New System.Drawing.Size(134, 22)
         Me.mnuRefreshList1HRWF.Text = "Refresh List"
         '
         'TabReqQueue
         '
         Me.TabReqQueue.Controls.Add(Me.PanelRequisition)
         Me.TabReqQueue.Controls.Add(Me.Panel5)
-        Me.TabReqQueue.Location = New System.Drawing.Point(4, CPOType)
+        Me.TabReqQueue.Location = New System.Drawing.Point(4, 22)
         Me.TabReqQueue.Name = "TabReqQueue"
         Me.TabReqQueue.Padding = New System.Windows.Forms.Padding(3)
         Me.TabReqQueue.Size = New System.Drawing.Size(1010, 559)
@@ -756,7 +756,7 @@ Partial Class frmMain
         DataGridViewCellStyle68.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle68.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.grdQueueResults.RowHeadersDefaultCellStyle = DataGridViewCellStyle68
-        Me.grdQueueResults.RowHeight = CPOType
+        Me.grdQueueResults.RowHeight = 22
         Me.grdQueueResults.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdQueueResults.Size = New System.Drawing.Size(970, 460)
         Me.grdQueueResults.SmartCombo = False
@@ -772,74 +772,74 @@ Partial Class frmMain
         'cmnuApprove
         '
         Me.cmnuApprove.Name = "cmnuApprove"
-        Me.cmnuApprove.Size = New System.Drawing.Size(172, CPOType)
+        Me.cmnuApprove.Size = New System.Drawing.Size(172, 22)
         Me.cmnuApprove.Text = "Approve"
         '
         'cmnuApproveWithNote
         '
         Me.cmnuApproveWithNote.Name = "cmnuApproveWithNote"
-        Me.cmnuApproveWithNote.Size = New System.Drawing.Size(172, CPOType)
+        Me.cmnuApproveWithNote.Size = New System.Drawing.Size(172, 22)
         Me.cmnuApproveWithNote.Text = "Approve with note"
         '
         'cmnuRefer
         '
         Me.cmnuRefer.Name = "cmnuRefer"
-        Me.cmnuRefer.Size = New System.Drawing.Size(172, CPOType)
+        Me.cmnuRefer.Size = New System.Drawing.Size(172, 22)
         Me.cmnuRefer.Text = "Refer"
         '
         'cmnuReRoute
         '
         Me.cmnuReRoute.Name = "cmnuReRoute"
-        Me.cmnuReRoute.Size = New System.Drawing.Size(172, CPOType)
+        Me.cmnuReRoute.Size = New System.Drawing.Size(172, 22)
         Me.cmnuReRoute.Text = "Re Route"
         '
         'cmnuInspect2
         '
         Me.cmnuInspect2.Name = "cmnuInspect2"
-        Me.cmnuInspect2.Size = New System.Drawing.Size(172, CPOType)
+        Me.cmnuInspect2.Size = New System.Drawing.Size(172, 22)
         Me.cmnuInspect2.Text = "Inspect"
         '
         'cmnuView
         '
         Me.cmnuView.Name = "cmnuView"
-        Me.cmnuView.Size = New System.Drawing.Size(172, CPOType)
+        Me.cmnuView.Size = New System.Drawing.Size(172, 22)
         Me.cmnuView.Text = "View"
         '
         'cmnuAssnPO
         '
         Me.cmnuAssnPO.Name = "cmnuAssnPO"
-        Me.cmnuAssnPO.Size = New System.Drawing.Size(172, CPOType)
+        Me.cmnuAssnPO.Size = New System.Drawing.Size(172, 22)
         Me.cmnuAssnPO.Text = "Assign PO"
         '
         'cmnuShow2
         '
         Me.cmnuShow2.Name = "cmnuShow2"
-        Me.cmnuShow2.Size = New System.Drawing.Size(172, CPOType)
+        Me.cmnuShow2.Size = New System.Drawing.Size(172, 22)
         Me.cmnuShow2.Text = "Show"
         '
         'cmnuCancel
         '
         Me.cmnuCancel.Name = "cmnuCancel"
-        Me.cmnuCancel.Size = New System.Drawing.Size(172, CPOType)
+        Me.cmnuCancel.Size = New System.Drawing.Size(172, 22)
         Me.cmnuCancel.Text = "Cancel"
         '
         'cmnuNotes2
         '
         Me.cmnuNotes2.Name = "cmnuNotes2"
-        Me.cmnuNotes2.Size = New System.Drawing.Size(172, CPOType)
+        Me.cmnuNotes2.Size = New System.Drawing.Size(172, 22)
         Me.cmnuNotes2.Text = "Notes"
         '
         'cmnuAttachments2
         '
         Me.cmnuAttachments2.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuRefreshList1})
         Me.cmnuAttachments2.Name = "cmnuAttachments2"
-        Me.cmnuAttachments2.Size = New System.Drawing.Size(172, CPOType)
+        Me.cmnuAttachments2.Size = New System.Drawing.Size(172, 22)
         Me.cmnuAttachments2.Text = CHRWFAttachments
         '
         'mnuRefreshList1
         '
         Me.mnuRefreshList1.Name = "mnuRefreshList1"
-        Me.mnuRefreshList1.Size = New System.Drawing.Size(134, CPOType)
+        Me.mnuRefreshList1.Size = New System.Drawing.Size(134, 22)
         Me.mnuRefreshList1.Text = "Refresh List"
         '
         'Panel5
@@ -881,7 +881,7 @@ Partial Class frmMain
         '
         'TabFinQueue
         '
-        Me.TabFinQueue.Location = New System.Drawing.Point(4, CPOType)
+        Me.TabFinQueue.Location = New System.Drawing.Point(4, 22)
         Me.TabFinQueue.Name = "TabFinQueue"
         Me.TabFinQueue.Size = New System.Drawing.Size(1010, 559)
         Me.TabFinQueue.TabIndex = 2
@@ -890,7 +890,7 @@ Partial Class frmMain
         '
         'TabPOCOQueue
         '
-        Me.TabPOCOQueue.Location = New System.Drawing.Point(4, CPOType)
+        Me.TabPOCOQueue.Location = New System.Drawing.Point(4, 22)
         Me.TabPOCOQueue.Name = "TabPOCOQueue"
         Me.TabPOCOQueue.Padding = New System.Windows.Forms.Padding(3)
         Me.TabPOCOQueue.Size = New System.Drawing.Size(1010, 559)
@@ -1030,7 +1030,7 @@ Partial Class frmMain
         '
         Me.tsmAbout.Name = "tsmAbout"
         Me.tsmAbout.ShortcutKeys = CType((System.Windows.Forms.Keys.Shift Or System.Windows.Forms.Keys.F12), System.Windows.Forms.Keys)
-        Me.tsmAbout.Size = New System.Drawing.Size(184, CPOType)
+        Me.tsmAbout.Size = New System.Drawing.Size(184, 22)
         Me.tsmAbout.Text = "About"
         '
         'imgToolbar
@@ -1059,14 +1059,14 @@ Partial Class frmMain
         '
         Me.tsmShowStatus.Name = "tsmShowStatus"
         Me.tsmShowStatus.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.F12), System.Windows.Forms.Keys)
-        Me.tsmShowStatus.Size = New System.Drawing.Size(190, CPOType)
+        Me.tsmShowStatus.Size = New System.Drawing.Size(190, 22)
         Me.tsmShowStatus.Text = "Show Status"
         '
         'tsmSettings
         '
         Me.tsmSettings.Enabled = False
         Me.tsmSettings.Name = "tsmSettings"
-        Me.tsmSettings.Size = New System.Drawing.Size(190, CPOType)
+        Me.tsmSettings.Size = New System.Drawing.Size(190, 22)
         Me.tsmSettings.Text = "Settings"
         Me.tsmSettings.Visible = False
         '
@@ -1074,13 +1074,13 @@ Partial Class frmMain
         '
         Me.mnuSettings.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuAccountSettings, Me.DefaultStartupScreenToolStripMenuItem, Me.mnuGridSettings, Me.mnuPOQuickViewSettings, Me.mnuHRQueueSettings, Me.SelectPDFViewerToolStripMenuItem})
         Me.mnuSettings.Name = "mnuSettings"
-        Me.mnuSettings.Size = New System.Drawing.Size(190, CPOType)
+        Me.mnuSettings.Size = New System.Drawing.Size(190, 22)
         Me.mnuSettings.Text = "Settings"
         '
         'mnuAccountSettings
         '
         Me.mnuAccountSettings.Name = "mnuAccountSettings"
-        Me.mnuAccountSettings.Size = New System.Drawing.Size(197, CPOType)
+        Me.mnuAccountSettings.Size = New System.Drawing.Size(197, 22)
         Me.mnuAccountSettings.Text = "Account Settings"
         Me.mnuAccountSettings.Visible = False
         '
@@ -1088,7 +1088,7 @@ Partial Class frmMain
         '
         Me.DefaultStartupScreenToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuStartupQueue, Me.mnuStartupReqs, Me.mnuStartupPOs})
         Me.DefaultStartupScreenToolStripMenuItem.Name = "DefaultStartupScreenToolStripMenuItem"
-        Me.DefaultStartupScreenToolStripMenuItem.Size = New System.Drawing.Size(197, CPOType)
+        Me.DefaultStartupScreenToolStripMenuItem.Size = New System.Drawing.Size(197, 22)
         Me.DefaultStartupScreenToolStripMenuItem.Text = "Default Startup Screen"
         Me.DefaultStartupScreenToolStripMenuItem.Visible = False
         '
@@ -1096,47 +1096,47 @@ Partial Class frmMain
         '
         Me.mnuStartupQueue.CheckOnClick = True
         Me.mnuStartupQueue.Name = "mnuStartupQueue"
-        Me.mnuStartupQueue.Size = New System.Drawing.Size(183, CPOType)
+        Me.mnuStartupQueue.Size = New System.Drawing.Size(183, 22)
         Me.mnuStartupQueue.Text = "Queue Management"
         '
         'mnuStartupReqs
         '
         Me.mnuStartupReqs.CheckOnClick = True
         Me.mnuStartupReqs.Name = "mnuStartupReqs"
-        Me.mnuStartupReqs.Size = New System.Drawing.Size(183, CPOType)
+        Me.mnuStartupReqs.Size = New System.Drawing.Size(183, 22)
         Me.mnuStartupReqs.Text = "Requisitions"
         '
         'mnuStartupPOs
         '
         Me.mnuStartupPOs.CheckOnClick = True
         Me.mnuStartupPOs.Name = "mnuStartupPOs"
-        Me.mnuStartupPOs.Size = New System.Drawing.Size(183, CPOType)
+        Me.mnuStartupPOs.Size = New System.Drawing.Size(183, 22)
         Me.mnuStartupPOs.Text = "Purchase Orders"
         '
         'mnuGridSettings
         '
         Me.mnuGridSettings.Name = "mnuGridSettings"
-        Me.mnuGridSettings.Size = New System.Drawing.Size(197, CPOType)
+        Me.mnuGridSettings.Size = New System.Drawing.Size(197, 22)
         Me.mnuGridSettings.Text = "Grid Color Settings"
         Me.mnuGridSettings.Visible = False
         '
         'mnuPOQuickViewSettings
         '
         Me.mnuPOQuickViewSettings.Name = "mnuPOQuickViewSettings"
-        Me.mnuPOQuickViewSettings.Size = New System.Drawing.Size(197, CPOType)
+        Me.mnuPOQuickViewSettings.Size = New System.Drawing.Size(197, 22)
         Me.mnuPOQuickViewSettings.Text = "PO Quick View Settings"
         '
         'mnuHRQueueSettings
         '
         Me.mnuHRQueueSettings.Name = "mnuHRQueueSettings"
-        Me.mnuHRQueueSettings.Size = New System.Drawing.Size(197, CPOType)
+        Me.mnuHRQueueSettings.Size = New System.Drawing.Size(197, 22)
         Me.mnuHRQueueSettings.Text = "HR Queue Settings"
         '
         'SelectPDFViewerToolStripMenuItem
         '
         Me.SelectPDFViewerToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuQSSPDFReader, Me.mnuClassicPDFReader})
         Me.SelectPDFViewerToolStripMenuItem.Name = "SelectPDFViewerToolStripMenuItem"
-        Me.SelectPDFViewerToolStripMenuItem.Size = New System.Drawing.Size(197, CPOType)
+        Me.SelectPDFViewerToolStripMenuItem.Size = New System.Drawing.Size(197, 22)
         Me.SelectPDFViewerToolStripMenuItem.Text = "Select PDF Viewer"
         '
         'mnuQSSPDFReader
@@ -1144,20 +1144,20 @@ Partial Class frmMain
         Me.mnuQSSPDFReader.Checked = True
         Me.mnuQSSPDFReader.CheckState = System.Windows.Forms.CheckState.Checked
         Me.mnuQSSPDFReader.Name = "mnuQSSPDFReader"
-        Me.mnuQSSPDFReader.Size = New System.Drawing.Size(187, CPOType)
+        Me.mnuQSSPDFReader.Size = New System.Drawing.Size(187, 22)
         Me.mnuQSSPDFReader.Text = "QSS PDF Viewer"
         '
         'mnuClassicPDFReader
         '
         Me.mnuClassicPDFReader.Name = "mnuClassicPDFReader"
-        Me.mnuClassicPDFReader.Size = New System.Drawing.Size(187, CPOType)
+        Me.mnuClassicPDFReader.Size = New System.Drawing.Size(187, 22)
         Me.mnuClassicPDFReader.Text = "Classic Adobe Reader"
         '
         'tsmClearSettings
         '
         Me.tsmClearSettings.CheckOnClick = True
         Me.tsmClearSettings.Name = "tsmClearSettings"
-        Me.tsmClearSettings.Size = New System.Drawing.Size(190, CPOType)
+        Me.tsmClearSettings.Size = New System.Drawing.Size(190, 22)
         Me.tsmClearSettings.Text = "Clear Settings on Exit"
         '
         'ToolStripMenuItem1
@@ -1169,7 +1169,7 @@ Partial Class frmMain
         '
         Me.tsmExit.Name = "tsmExit"
         Me.tsmExit.ShortcutKeys = System.Windows.Forms.Keys.F12
-        Me.tsmExit.Size = New System.Drawing.Size(190, CPOType)
+        Me.tsmExit.Size = New System.Drawing.Size(190, 22)
         Me.tsmExit.Text = "Exit"
         '
         'mnuOptions
@@ -1182,94 +1182,94 @@ Partial Class frmMain
         'mnuApprovedPOs
         '
         Me.mnuApprovedPOs.Name = "mnuApprovedPOs"
-        Me.mnuApprovedPOs.Size = New System.Drawing.Size(204, CPOType)
+        Me.mnuApprovedPOs.Size = New System.Drawing.Size(204, 22)
         Me.mnuApprovedPOs.Text = "Show Approved POs"
         '
         'mnuRefresh
         '
         Me.mnuRefresh.Name = "mnuRefresh"
         Me.mnuRefresh.ShortcutKeys = System.Windows.Forms.Keys.F5
-        Me.mnuRefresh.Size = New System.Drawing.Size(204, CPOType)
+        Me.mnuRefresh.Size = New System.Drawing.Size(204, 22)
         Me.mnuRefresh.Text = "Refresh Queue"
         '
         'mnuSuperuser
         '
         Me.mnuSuperuser.Name = "mnuSuperuser"
-        Me.mnuSuperuser.Size = New System.Drawing.Size(204, CPOType)
+        Me.mnuSuperuser.Size = New System.Drawing.Size(204, 22)
         Me.mnuSuperuser.Text = "Select Processing Queue"
         '
         'mnuApprove
         '
         Me.mnuApprove.Name = "mnuApprove"
-        Me.mnuApprove.Size = New System.Drawing.Size(204, CPOType)
+        Me.mnuApprove.Size = New System.Drawing.Size(204, 22)
         Me.mnuApprove.Text = "Approve"
         '
         'mnuApproveWithNote
         '
         Me.mnuApproveWithNote.Name = "mnuApproveWithNote"
-        Me.mnuApproveWithNote.Size = New System.Drawing.Size(204, CPOType)
+        Me.mnuApproveWithNote.Size = New System.Drawing.Size(204, 22)
         Me.mnuApproveWithNote.Text = "Approve with note"
         '
         'mnuRefer
         '
         Me.mnuRefer.Name = "mnuRefer"
-        Me.mnuRefer.Size = New System.Drawing.Size(204, CPOType)
+        Me.mnuRefer.Size = New System.Drawing.Size(204, 22)
         Me.mnuRefer.Text = "Refer"
         '
         'mnuReRoute
         '
         Me.mnuReRoute.Name = "mnuReRoute"
-        Me.mnuReRoute.Size = New System.Drawing.Size(204, CPOType)
+        Me.mnuReRoute.Size = New System.Drawing.Size(204, 22)
         Me.mnuReRoute.Text = "Re Route"
         '
         'mnuInspect
         '
         Me.mnuInspect.Name = "mnuInspect"
         Me.mnuInspect.ShortcutKeys = System.Windows.Forms.Keys.F4
-        Me.mnuInspect.Size = New System.Drawing.Size(204, CPOType)
+        Me.mnuInspect.Size = New System.Drawing.Size(204, 22)
         Me.mnuInspect.Text = "Inspect"
         '
         'mnuView
         '
         Me.mnuView.Name = "mnuView"
-        Me.mnuView.Size = New System.Drawing.Size(204, CPOType)
+        Me.mnuView.Size = New System.Drawing.Size(204, 22)
         Me.mnuView.Text = "View"
         '
         'mnuAssnPO
         '
         Me.mnuAssnPO.Name = "mnuAssnPO"
-        Me.mnuAssnPO.Size = New System.Drawing.Size(204, CPOType)
+        Me.mnuAssnPO.Size = New System.Drawing.Size(204, 22)
         Me.mnuAssnPO.Text = "Assign PO"
         '
         'mnuShow
         '
         Me.mnuShow.Name = "mnuShow"
-        Me.mnuShow.Size = New System.Drawing.Size(204, CPOType)
+        Me.mnuShow.Size = New System.Drawing.Size(204, 22)
         Me.mnuShow.Text = "Show"
         '
         'mnuCancel
         '
         Me.mnuCancel.Name = "mnuCancel"
-        Me.mnuCancel.Size = New System.Drawing.Size(204, CPOType)
+        Me.mnuCancel.Size = New System.Drawing.Size(204, 22)
         Me.mnuCancel.Text = "Cancel"
         '
         'mnuRepairRoute
         '
         Me.mnuRepairRoute.Name = "mnuRepairRoute"
-        Me.mnuRepairRoute.Size = New System.Drawing.Size(204, CPOType)
+        Me.mnuRepairRoute.Size = New System.Drawing.Size(204, 22)
         Me.mnuRepairRoute.Text = "Repair Lost Route"
         '
         'mnuSetAbsence
         '
         Me.mnuSetAbsence.Name = "mnuSetAbsence"
-        Me.mnuSetAbsence.Size = New System.Drawing.Size(204, CPOType)
+        Me.mnuSetAbsence.Size = New System.Drawing.Size(204, 22)
         Me.mnuSetAbsence.Text = "Set Absence"
         '
         'mnuToggleYear
         '
         Me.mnuToggleYear.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuToggleYear1, Me.mnuToggleYear2})
         Me.mnuToggleYear.Name = "mnuToggleYear"
-        Me.mnuToggleYear.Size = New System.Drawing.Size(204, CPOType)
+        Me.mnuToggleYear.Size = New System.Drawing.Size(204, 22)
         Me.mnuToggleYear.Text = "Toggle Year"
         '
         'mnuToggleYear1
@@ -1277,34 +1277,34 @@ Partial Class frmMain
         Me.mnuToggleYear1.Checked = True
         Me.mnuToggleYear1.CheckState = System.Windows.Forms.CheckState.Checked
         Me.mnuToggleYear1.Name = "mnuToggleYear1"
-        Me.mnuToggleYear1.Size = New System.Drawing.Size(102, CPOType)
+        Me.mnuToggleYear1.Size = New System.Drawing.Size(102, 22)
         Me.mnuToggleYear1.Text = "Year1"
         '
         'mnuToggleYear2
         '
         Me.mnuToggleYear2.Name = "mnuToggleYear2"
-        Me.mnuToggleYear2.Size = New System.Drawing.Size(102, CPOType)
+        Me.mnuToggleYear2.Size = New System.Drawing.Size(102, 22)
         Me.mnuToggleYear2.Text = "Year2"
         '
         'tsmPrintScreen
         '
         Me.tsmPrintScreen.Name = "tsmPrintScreen"
         Me.tsmPrintScreen.ShortcutKeys = System.Windows.Forms.Keys.F11
-        Me.tsmPrintScreen.Size = New System.Drawing.Size(204, CPOType)
+        Me.tsmPrintScreen.Size = New System.Drawing.Size(204, 22)
         Me.tsmPrintScreen.Text = "Print Screen"
         '
         'tsmGridOutput
         '
         Me.tsmGridOutput.Name = "tsmGridOutput"
         Me.tsmGridOutput.ShortcutKeys = CType((System.Windows.Forms.Keys.Shift Or System.Windows.Forms.Keys.F11), System.Windows.Forms.Keys)
-        Me.tsmGridOutput.Size = New System.Drawing.Size(204, CPOType)
+        Me.tsmGridOutput.Size = New System.Drawing.Size(204, 22)
         Me.tsmGridOutput.Text = "Grid Output"
         '
         'mnuPOQuickView
         '
         Me.mnuPOQuickView.Name = "mnuPOQuickView"
         Me.mnuPOQuickView.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.F11), System.Windows.Forms.Keys)
-        Me.mnuPOQuickView.Size = New System.Drawing.Size(204, CPOType)
+        Me.mnuPOQuickView.Size = New System.Drawing.Size(204, 22)
         Me.mnuPOQuickView.Text = "PO Quick View"
         '
         'mnuHelp
@@ -1317,7 +1317,7 @@ Partial Class frmMain
         'colName
         '
         Me.colName.HeaderText = "Name"
-        Me.colName.MinimumWidth = CPOAssignFlag
+        Me.colName.MinimumWidth = 10
         Me.colName.Name = "colName"
         Me.colName.ReadOnly = True
         Me.colName.Width = 200

@@ -43,7 +43,7 @@ Partial Public Class frmMain
             ' Any exception, such as a hit outside a row, is swallowed here and leaves the menu
             ' fonts as they were.
             grdQueueResults.Rows(hti.RowIndex).Cells(hti.ColumnIndex).Selected = True
-            grdQueueResults.SetCellValue(0, hti.RowIndex, True)
+            grdQueueResults.SetCellValue(CCheckbox, hti.RowIndex, True)
             ValidateChildren()
 
             ' A bold menu item tells the user that notes exist for the row. Column 13 below plays
@@ -54,7 +54,7 @@ Partial Public Class frmMain
                 Me.cmnuNotes2.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
             End If
 
-            If grdQueueResults.GetCellValue(13, hti.RowIndex).ToString().Trim() = "Yes" Then
+            If grdQueueResults.GetCellValue(CATPresent, hti.RowIndex).ToString().Trim() = "Yes" Then
                 Me.cmnuAttachments2.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
             Else
                 Me.cmnuAttachments2.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -121,7 +121,7 @@ Partial Public Class frmMain
                 'This sends the required attachment doc type to the AttachmentsManager, based on the FuncType.  These are Interface Specific.
                 Dim _requiredAttachmentDoctType As TELTANORSystem.WCFServices.Wrappers.MarshallerObjects.AttachmentDocType
                 Select Case e.ColumnIndex
-                    Case 13
+                    Case CHRWFAppNotesDispIndex
                         If e.Button <> Windows.Forms.MouseButtons.Left Then
                             Exit Sub
                         End If
@@ -137,7 +137,7 @@ Partial Public Class frmMain
                         End Try
                         Exit Sub
 
-                    Case 14
+                    Case CHRWFReqNotesDispIndex
                         If e.Button <> Windows.Forms.MouseButtons.Left Then
                             Exit Sub
                         End If
@@ -174,25 +174,25 @@ Partial Public Class frmMain
                         Exit Sub
                     ' Both extra-data columns route here and always exit, so clicking them never
                     ' toggles the select box.
-                    Case 20, 21
+                    Case CHRWFExtraDataDispIndex, CHRWFExtraDataIndex
                         'EXTRA DATA was clicked (either name below it!)
 
                         If grdHRWFQueueResults.Item(CHRWFExtraDataYesNo, e.RowIndex).Value.ToString = "Show" Then
-                            Dim _hrwfGridName() As String = {CHRWFReqID}
+                            Dim _hrwfHiddenCols() As String = {CHRWFReqID}
                             ' The popup lists the row's request data ("Site: 010; FTE: 1.00"), one field a row.
                             Dim strReqNo As String = grdHRWFQueueResults.Item(CHRWFReqNo, e.RowIndex).Value.ToString
                             For Each dr As DataRow In _dtHRWFRequestData.Select(CHRWFReqID & " = '" & strReqNo & "'") : dr.Delete() : Next
                             For Each strField() As String In RequestDataFields(grdHRWFQueueResults.Item(CHRWFExtraData, e.RowIndex).Value.ToString)
                                 _dtHRWFRequestData.Rows.Add(strReqNo, strField(0), strField(1))
                             Next
-                            Dim _frmQuickView As New frmQuickPeekGrid("HRWF", "HR Request", grdHRWFQueueResults.Item(CHRWFReqNo, e.RowIndex).Value.ToString, _dtHRWFRequestData, CHRWFReqID, _hrwfGridName)
+                            Dim _frmQuickView As New frmQuickPeekGrid("HRWF", "HR Request", grdHRWFQueueResults.Item(CHRWFReqNo, e.RowIndex).Value.ToString, _dtHRWFRequestData, CHRWFReqID, _hrwfHiddenCols)
                             _frmQuickView.ShowDialog()
                         Else
                             'DO NOTHING
                         End If
 
                         Exit Sub
-                    Case 15
+                    Case CHRWFAttachmentsDispIndex
                         ' Attachments open only on a left click by a user with HR access.
                         ' Otherwise the click exits without toggling the selection.
                         If (e.Button = Windows.Forms.MouseButtons.Left) And HasHRAccess = True Then
@@ -202,7 +202,7 @@ Partial Public Class frmMain
                                     Dim ReqNo As String = grdHRWFQueueResults.Item(CHRWFReqNo, e.RowIndex).Value.ToString
                                     Dim WFFuncType As String = grdHRWFQueueResults.Item(CHRWFFunctionType, e.RowIndex).Value.ToString
                                     Dim diNo As String = TELTANORClass.UserDiNo
-                                    Dim CurrentYear As String = QueueSelectedHRWFYear
+                                    Dim strYear As String = QueueSelectedHRWFYear
 
                                     ' Only these three function types set a document type. Any
                                     ' other value leaves _requiredAttachmentDoctType at the enum's
@@ -218,12 +218,12 @@ Partial Public Class frmMain
                                     End Select
 
                                     'START THE ATTACHMENTS TOOL
-                                    AttachmentsManager.LaunchAttachmentTool(_requiredAttachmentDoctType, diNo, CurrentYear, ReqNo)
+                                    AttachmentsManager.LaunchAttachmentTool(_requiredAttachmentDoctType, diNo, strYear, ReqNo)
 
                                     ' Read right after the attachment tool returns, using the same
                                     ' document type, district, year and request number as the
                                     ' launch.
-                                    Dim listAttachments As Microsoft.VisualBasic.Collection = AttachmentsManager.GetAttachmentsList(_requiredAttachmentDoctType, diNo, CurrentYear, ReqNo)
+                                    Dim listAttachments As Microsoft.VisualBasic.Collection = AttachmentsManager.GetAttachmentsList(_requiredAttachmentDoctType, diNo, strYear, ReqNo)
 
 
                                 Catch ex As Exception
@@ -279,16 +279,16 @@ Partial Public Class frmMain
                     Exit Sub
                 End If
                 Try
-                    Dim ApproveNote As String = CStr(grdQueueResults.Item(15, e.RowIndex).Value)
-                    ' Trimmed notes shorter than CNotes characters are treated as having no note,
-                    ' so nothing opens. With CNotes = 18, a 17-character note exits here and an
+                    Dim RoutingKey As String = CStr(grdQueueResults.Item(CRoutingSeqSuf, e.RowIndex).Value)
+                    ' Trimmed notes shorter than 18 characters are treated as having no note,
+                    ' so nothing opens. A 17-character note exits here and an
                     ' 18-character note opens the dialog.
-                    If ApproveNote Is Nothing OrElse ApproveNote.Trim().Length < CNotes Then
+                    If RoutingKey Is Nothing OrElse RoutingKey.Trim().Length < 18 Then
                         Exit Sub
                     End If
 
-                    Dim ReqNo As String = CStr(grdQueueResults.Item(2, e.RowIndex).Value)
-                    Dim _frmAppNotes As New frmApprovalNotes(ApproveNote, ReqNo)
+                    Dim ReqNo As String = CStr(grdQueueResults.Item(CReqNumber, e.RowIndex).Value)
+                    Dim _frmAppNotes As New frmApprovalNotes(RoutingKey, ReqNo)
                     _frmAppNotes.ShowDialog(Me)
                 Catch ex As Exception
                     'Record Error
@@ -304,21 +304,21 @@ Partial Public Class frmMain
                 Try
                     Dim ReqNo As String = ""
                     Dim diNo As String = ""
-                    Dim CurrentYear As String = ""
+                    Dim strYear As String = ""
                     diNo = TELTANORClass.UserDiNo
-                    CurrentYear = _QueueCurrentYear
-                    ReqNo = CStr(grdQueueResults.Item(2, e.RowIndex).Value)
+                    strYear = _QueueCurrentYear
+                    ReqNo = CStr(grdQueueResults.Item(CReqNumber, e.RowIndex).Value)
 
                     ' In view-only note mode the notes form opens read-only; every other mode
                     ' opens it for update.
                     If _USERSEC_GLNOTERQ.NoteMode = UserSecurityManager.Note_Mode.ViewOnly Then
                         Dim _frmNotes As New frmNotes(TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE.A_ModeView,
-                                                      "RQ", ReqNo, CurrentYear, diNo)
+                                                      "RQ", ReqNo, strYear, diNo)
                         _frmNotes.ShowDialog(Me)
                     Else
 
                         Dim _frmNotes As New frmNotes(TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations.DATA_FORM_MODE.A_ModeUpdate,
-                                                      "RQ", ReqNo, CurrentYear, diNo)
+                                                      "RQ", ReqNo, strYear, diNo)
                         _frmNotes.ShowDialog(Me)
                     End If
 
@@ -328,7 +328,7 @@ Partial Public Class frmMain
                 End Try
                 Exit Sub
 
-            ElseIf e.ColumnIndex = 13 Then
+            ElseIf e.ColumnIndex = CATPresent Then
                 If e.Button <> Windows.Forms.MouseButtons.Left Then
                     Exit Sub
                 End If
@@ -337,7 +337,7 @@ Partial Public Class frmMain
                     Try
 
 
-                        Dim reqno As String = grdQueueResults.GetCellValue(2, e.RowIndex).ToString()
+                        Dim reqno As String = grdQueueResults.GetCellValue(CReqNumber, e.RowIndex).ToString()
                         Dim frmDocs As New frmViewFilesQuick()
 
                         frmDocs.GetAttachmentData(frmViewFilesQuick.FormMode.Requisition, reqno, "000000", TELTANORClass.UserDiNo, _QueueCurrentYear)
@@ -357,10 +357,10 @@ Partial Public Class frmMain
             Else
                 If e.Button = Windows.Forms.MouseButtons.Left Then
                     ' Column 0 is the select box. Its value is read as a Boolean and flipped.
-                    If grdQueueResults.GetCellValue(0, e.RowIndex) Then
-                        grdQueueResults.SetCellValue(0, e.RowIndex, False)
+                    If grdQueueResults.GetCellValue(CCheckbox, e.RowIndex) Then
+                        grdQueueResults.SetCellValue(CCheckbox, e.RowIndex, False)
                     Else
-                        grdQueueResults.SetCellValue(0, e.RowIndex, True)
+                        grdQueueResults.SetCellValue(CCheckbox, e.RowIndex, True)
                     End If
                     ' EndEdit commits the flipped value so the checkbox shows the new state at
                     ' once.

@@ -45,8 +45,8 @@ Partial Public Class frmMain
 				' This renames whatever column sits at index 0, so it assumes the grid had no
 				' columns before this call. On a grid that already has columns, the first
 				' existing column would take the name instead of _CheckCol.
-				.Columns(0).Name = CHRWFCheckBox
-				.Columns(0).HeaderText = ""
+				.Columns(CCheckbox).Name = CHRWFCheckBox
+				.Columns(CCheckbox).HeaderText = ""
 				.Columns(CHRWFCheckBox).Width = 25
 				.Columns(CHRWFCheckBox).ReadOnly = False
 				.Columns(CHRWFCheckBox).Visible = True
@@ -214,14 +214,14 @@ Partial Public Class frmMain
 
 				.Columns.Add("ReqWOAcct", "ReqWOAcct")
 				.Columns("ReqWOAcct").HeaderText = "ReqWOAcct"
-				.Columns("ReqWOAcct").Width = CPOAssignFlag
+				.Columns("ReqWOAcct").Width = 10
 				.Columns("ReqWOAcct").ReadOnly = True
 				.Columns("ReqWOAcct").Visible = False
 				.Columns("ReqWOAcct").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
 				.Columns("ReqWOAcct").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
 				.Columns.Add("CanAppWOAcct", "CanAppWOAcct")
 				.Columns("CanAppWOAcct").HeaderText = "CanAppWOAcct"
-				.Columns("CanAppWOAcct").Width = CPOAssignFlag
+				.Columns("CanAppWOAcct").Width = 10
 				.Columns("CanAppWOAcct").ReadOnly = True
 				.Columns("CanAppWOAcct").Visible = False
 				.Columns("CanAppWOAcct").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
@@ -273,34 +273,34 @@ Partial Public Class frmMain
 				.Columns(CHRWFCheckBox).Visible = True
 				.Columns(CHRWFCheckBox).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
 
-				.Columns.Add(CHRWFSe, CHRWFSe)
-				.Columns(CHRWFSe).HeaderText = CHRWFSe
-				.Columns(CHRWFSe).Width = 25
-				.Columns(CHRWFSe).ReadOnly = True
-				.Columns(CHRWFSe).Visible = False
-				.Columns(CHRWFSe).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
-				.Columns(CHRWFSe).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
+				.Columns.Add(CHRWFSeq, CHRWFSeq)
+				.Columns(CHRWFSeq).HeaderText = CHRWFSeq
+				.Columns(CHRWFSeq).Width = 25
+				.Columns(CHRWFSeq).ReadOnly = True
+				.Columns(CHRWFSeq).Visible = False
+				.Columns(CHRWFSeq).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
+				.Columns(CHRWFSeq).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
 
 
-				' In this grid the column headed "Se" is CHRWFSr, while CHRWFSe above stays
-				' hidden. Code reading the shown "Se" value must use CHRWFSr.
-				.Columns.Add(CHRWFSr, CHRWFSr)
+				' In this grid the column headed "Se" is CHRWFSeries, while CHRWFSeq above stays
+				' hidden. Code reading the shown "Se" value must use CHRWFSeries.
+				.Columns.Add(CHRWFSeries, CHRWFSeries)
 
-				.Columns(CHRWFSr).HeaderText = "Se"
+				.Columns(CHRWFSeries).HeaderText = "Se"
 
-				.Columns(CHRWFSr).Width = 25
-				.Columns(CHRWFSr).ReadOnly = True
-				.Columns(CHRWFSr).Visible = True
-				.Columns(CHRWFSr).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
-				.Columns(CHRWFSr).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
+				.Columns(CHRWFSeries).Width = 25
+				.Columns(CHRWFSeries).ReadOnly = True
+				.Columns(CHRWFSeries).Visible = True
+				.Columns(CHRWFSeries).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
+				.Columns(CHRWFSeries).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
 
-				.Columns.Add(CHRWFSf, CHRWFSf)
-				.Columns(CHRWFSf).HeaderText = "Sf"
-				.Columns(CHRWFSf).Width = 25
-				.Columns(CHRWFSf).ReadOnly = True
-				.Columns(CHRWFSf).Visible = False
-				.Columns(CHRWFSf).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
-				.Columns(CHRWFSf).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
+				.Columns.Add(CHRWFSuffix, CHRWFSuffix)
+				.Columns(CHRWFSuffix).HeaderText = "Sf"
+				.Columns(CHRWFSuffix).Width = 25
+				.Columns(CHRWFSuffix).ReadOnly = True
+				.Columns(CHRWFSuffix).Visible = False
+				.Columns(CHRWFSuffix).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
+				.Columns(CHRWFSuffix).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
 
 
 				.Columns.Add(CHRWFReqNo, CHRWFReqNo)
@@ -489,9 +489,9 @@ Partial Public Class frmMain
 				' The check state is bound as well, so ticking a box writes into the view's
 				' CHRWFCheckBox field, not just into the cell.
 				.Columns(CHRWFCheckBox).DataPropertyName = CHRWFCheckBox
-				.Columns(CHRWFSe).DataPropertyName = CHRWFSe
-				.Columns(CHRWFSr).DataPropertyName = CHRWFSr
-				.Columns(CHRWFSf).DataPropertyName = CHRWFSf
+				.Columns(CHRWFSeq).DataPropertyName = CHRWFSeq
+				.Columns(CHRWFSeries).DataPropertyName = CHRWFSeries
+				.Columns(CHRWFSuffix).DataPropertyName = CHRWFSuffix
 
 				.Columns(CHRWFReqNo).DataPropertyName = CHRWFReqNo
 				.Columns(CHRWFReqDesc).DataPropertyName = CHRWFReqDesc

@@ -15,22 +15,22 @@ Partial Public Class frmMain
     ''' marked only for users with HR access, and ExtraDataYesNo only where its value is "Show".
     ''' </summary>
     Private Sub UnderlineValues()
-        Dim intRowCounterv As Integer
-        For intRowCounterv = 0 To Me.grdHRWFQueueResults.RowCount - 1
-            Me.grdHRWFQueueResults.Rows(intRowCounterv).Cells(CHRWFAppNotes).Style.Font = New Drawing.Font("Tahoma", 8.25, FontStyle.Underline, GraphicsUnit.Point, CType(0, Byte))
-            Me.grdHRWFQueueResults.Rows(intRowCounterv).Cells(CHRWFAppNotes).Style.ForeColor = Color.Blue
-            Me.grdHRWFQueueResults.Rows(intRowCounterv).Cells(CHRWFReqNotes).Style.Font = New Drawing.Font("Tahoma", 8.25, FontStyle.Underline, GraphicsUnit.Point, CType(0, Byte))
-            Me.grdHRWFQueueResults.Rows(intRowCounterv).Cells(CHRWFReqNotes).Style.ForeColor = Color.Blue
+        Dim intRowCounter As Integer
+        For intRowCounter = 0 To Me.grdHRWFQueueResults.RowCount - 1
+            Me.grdHRWFQueueResults.Rows(intRowCounter).Cells(CHRWFAppNotes).Style.Font = New Drawing.Font("Tahoma", 8.25, FontStyle.Underline, GraphicsUnit.Point, CType(0, Byte))
+            Me.grdHRWFQueueResults.Rows(intRowCounter).Cells(CHRWFAppNotes).Style.ForeColor = Color.Blue
+            Me.grdHRWFQueueResults.Rows(intRowCounter).Cells(CHRWFReqNotes).Style.Font = New Drawing.Font("Tahoma", 8.25, FontStyle.Underline, GraphicsUnit.Point, CType(0, Byte))
+            Me.grdHRWFQueueResults.Rows(intRowCounter).Cells(CHRWFReqNotes).Style.ForeColor = Color.Blue
             If HasHRAccess = True Then
-                Me.grdHRWFQueueResults.Rows(intRowCounterv).Cells(CHRWFAttachments).Style.Font = New Drawing.Font("Tahoma", 8.25, FontStyle.Underline, GraphicsUnit.Point, CType(0, Byte))
-                Me.grdHRWFQueueResults.Rows(intRowCounterv).Cells(CHRWFAttachments).Style.ForeColor = Color.Blue
+                Me.grdHRWFQueueResults.Rows(intRowCounter).Cells(CHRWFAttachments).Style.Font = New Drawing.Font("Tahoma", 8.25, FontStyle.Underline, GraphicsUnit.Point, CType(0, Byte))
+                Me.grdHRWFQueueResults.Rows(intRowCounter).Cells(CHRWFAttachments).Style.ForeColor = Color.Blue
             End If
 
-            Me.grdHRWFQueueResults.Rows(intRowCounterv).Cells(CHRWFExtraData).Style.Font = New Drawing.Font("Tahoma", 8.25, FontStyle.Underline, GraphicsUnit.Point, CType(0, Byte))
-            Me.grdHRWFQueueResults.Rows(intRowCounterv).Cells(CHRWFExtraData).Style.ForeColor = Color.Blue
-            If Me.grdHRWFQueueResults.Item(CHRWFExtraDataYesNo, intRowCounterv).Value.ToString = "Show" Then
-                Me.grdHRWFQueueResults.Rows(intRowCounterv).Cells(CHRWFExtraDataYesNo).Style.Font = New Drawing.Font("Tahoma", 8.25, FontStyle.Underline, GraphicsUnit.Point, CType(0, Byte))
-                Me.grdHRWFQueueResults.Rows(intRowCounterv).Cells(CHRWFExtraDataYesNo).Style.ForeColor = Color.Blue
+            Me.grdHRWFQueueResults.Rows(intRowCounter).Cells(CHRWFExtraData).Style.Font = New Drawing.Font("Tahoma", 8.25, FontStyle.Underline, GraphicsUnit.Point, CType(0, Byte))
+            Me.grdHRWFQueueResults.Rows(intRowCounter).Cells(CHRWFExtraData).Style.ForeColor = Color.Blue
+            If Me.grdHRWFQueueResults.Item(CHRWFExtraDataYesNo, intRowCounter).Value.ToString = "Show" Then
+                Me.grdHRWFQueueResults.Rows(intRowCounter).Cells(CHRWFExtraDataYesNo).Style.Font = New Drawing.Font("Tahoma", 8.25, FontStyle.Underline, GraphicsUnit.Point, CType(0, Byte))
+                Me.grdHRWFQueueResults.Rows(intRowCounter).Cells(CHRWFExtraDataYesNo).Style.ForeColor = Color.Blue
 
             End If
         Next
@@ -72,18 +72,18 @@ Partial Public Class frmMain
     ''' intended row first. Returns True only when the service call reports success.
     ''' </summary>
     Public Function MakeCallForApprovalHRWF(lstcomments As List(Of HrrqApprovalActionCommentsDto)) As Boolean
-        Dim objQQ As New HrrqApprovalActionDto
-        objQQ.CompleteRouteFlag = "N"
-        objQQ.HRRQApprovalComments = lstcomments
-        objQQ.ManualAssignFlag = "N"
+        Dim objApprovalAction As New HrrqApprovalActionDto
+        objApprovalAction.CompleteRouteFlag = "N"
+        objApprovalAction.HRRQApprovalComments = lstcomments
+        objApprovalAction.ManualAssignFlag = "N"
         ' The value is a single space, not an empty string.
-        objQQ.ManualAssignmentValue = " "
-        objQQ.RequestFunction = Me.grdHRWFQueueResults.Item(CHRWFFunctionID, Me.grdHRWFQueueResults.RowIndex).Value.ToString
-        objQQ.RequestId = Me.grdHRWFQueueResults.Item(CHRWFReqNo, Me.grdHRWFQueueResults.RowIndex).Value.ToString
-        objQQ.RequestSequence = Me.grdHRWFQueueResults.Item(CHRWFSe, Me.grdHRWFQueueResults.RowIndex).Value.ToString
-        objQQ.RequestSeries = Me.grdHRWFQueueResults.Item(CHRWFSr, Me.grdHRWFQueueResults.RowIndex).Value.ToString
-        objQQ.RequestSuffix = Me.grdHRWFQueueResults.Item(CHRWFSf, Me.grdHRWFQueueResults.RowIndex).Value.ToString
-        objQQ.EmployeeId = CurrentUser.UserId
+        objApprovalAction.ManualAssignmentValue = " "
+        objApprovalAction.RequestFunction = Me.grdHRWFQueueResults.Item(CHRWFFunctionID, Me.grdHRWFQueueResults.RowIndex).Value.ToString
+        objApprovalAction.RequestId = Me.grdHRWFQueueResults.Item(CHRWFReqNo, Me.grdHRWFQueueResults.RowIndex).Value.ToString
+        objApprovalAction.RequestSequence = Me.grdHRWFQueueResults.Item(CHRWFSeq, Me.grdHRWFQueueResults.RowIndex).Value.ToString
+        objApprovalAction.RequestSeries = Me.grdHRWFQueueResults.Item(CHRWFSeries, Me.grdHRWFQueueResults.RowIndex).Value.ToString
+        objApprovalAction.RequestSuffix = Me.grdHRWFQueueResults.Item(CHRWFSuffix, Me.grdHRWFQueueResults.RowIndex).Value.ToString
+        objApprovalAction.EmployeeId = CurrentUser.UserId
         Dim bllSuccess As Boolean = False
         DisplayStatus("Saving...")
         Dim strError = ""
@@ -92,7 +92,7 @@ Partial Public Class frmMain
         Dim strRelUrl = String.Format("/HrrqAppRoute/{0}/{1}", TELTANORClass.UserDiNo, getFullYear(TELTANORClass.UserYear))
         ' On failure strError holds the message, which replaces "Saving..." in the status bar.
         If New TELTANORNetRestClients.WebApiSyncCalls(Of HrrqRoutingActionResultDto)().UpDateSingleRecord(Of HrrqApprovalActionDto)(strRelUrl, hrrqResults, strError,
-                                                                                                      objQQ) = True Then
+                                                                                                      objApprovalAction) = True Then
             DisplayStatus("Record approved.")
             bllSuccess = True
         Else
@@ -119,7 +119,7 @@ Partial Public Class frmMain
         Try
             Dim strDocNo As String = Me.grdHRWFQueueResults.Item(CHRWFReqNo, Me.grdHRWFQueueResults.RowIndex).Value.ToString
             Dim strFunctionType As String = Me.grdHRWFQueueResults.Item(CHRWFFunctionType, Me.grdHRWFQueueResults.RowIndex).Value.ToString
-            Dim strLoginId As String = TELTANORClass.UserDiNo
+            Dim strDiNo As String = TELTANORClass.UserDiNo
             Dim strYear As String = QueueSelectedHRWFYear
             ' Each known function type code selects the attachment document type for payroll,
             ' staffing or leave requests.
@@ -132,8 +132,8 @@ Partial Public Class frmMain
                     atType = DocHRReqLeave
             End Select
             ' The tool is launched before the attachment list is fetched for the same document.
-            AttachmentsManager.LaunchAttachmentTool(atType, strLoginId, strYear, strDocNo)
-            AttachmentsManager.GetAttachmentsList(atType, strLoginId, strYear, strDocNo)
+            AttachmentsManager.LaunchAttachmentTool(atType, strDiNo, strYear, strDocNo)
+            AttachmentsManager.GetAttachmentsList(atType, strDiNo, strYear, strDocNo)
         Catch ex As Exception
             DisplayStatus(ex.Message)
         End Try

@@ -105,17 +105,17 @@ Partial Public Class frmMain
     Public Function GetHRWFQueueList() As String
 
         Dim errMsg = ""
-        Dim score As List(Of HrwfQueueDto) = Nothing
-        Dim dw As New WebApiSyncCalls(Of HrwfQueueDto)()
-        Dim success = dw.GetListOfRecords($"/hrwfqueues/{UserDiNo}", score, errMsg)
+        Dim queues As List(Of HrwfQueueDto) = Nothing
+        Dim restCalls As New WebApiSyncCalls(Of HrwfQueueDto)()
+        Dim success = restCalls.GetListOfRecords($"/hrwfqueues/{UserDiNo}", queues, errMsg)
 
-        ' _HRWFQueues gets whatever the call left in score, before success is checked. The return
+        ' _HRWFQueues gets whatever the call left in queues, before success is checked. The return
         ' value is always "".
-        _HRWFQueues = score
+        _HRWFQueues = queues
 
         If success Then
-            If score.Count > 0 Then
-                DisplayStatus($"{score.Count} record(s) found.")
+            If queues.Count > 0 Then
+                DisplayStatus($"{queues.Count} record(s) found.")
             Else
                 DisplayStatus($"No records found.")
             End If
@@ -128,15 +128,15 @@ Partial Public Class frmMain
 
     Private Function GetCurrentUser() As String
         Dim errMsg = ""
-        Dim score As List(Of HrwfUserDto) = Nothing
-        Dim dw As New WebApiSyncCalls(Of HrwfUserDto)()
-        Dim success = dw.GetListOfRecords($"/hrwfusers/{UserDiNo}", score, errMsg)
+        Dim users As List(Of HrwfUserDto) = Nothing
+        Dim restCalls As New WebApiSyncCalls(Of HrwfUserDto)()
+        Dim success = restCalls.GetListOfRecords($"/hrwfusers/{UserDiNo}", users, errMsg)
 
-        _HRWFUsers = score
+        _HRWFUsers = users
 
         If success Then
-            If score.Count > 0 Then
-                DisplayStatus($"{score.Count} record(s) found.")
+            If users.Count > 0 Then
+                DisplayStatus($"{users.Count} record(s) found.")
             Else
                 DisplayStatus($"No records found.")
             End If
@@ -162,9 +162,9 @@ Partial Public Class frmMain
             ' This guard lets the method run again without duplicating the queue table's columns.
             If .Columns.Count = 0 Then
                 .Columns.Add(CHRWFCheckBox, System.Type.GetType("System.Boolean"))
-                .Columns.Add(CHRWFSe)
-                .Columns.Add(CHRWFSr)
-                .Columns.Add(CHRWFSf)
+                .Columns.Add(CHRWFSeq)
+                .Columns.Add(CHRWFSeries)
+                .Columns.Add(CHRWFSuffix)
                 .Columns.Add(CHRWFReqNo)
                 .Columns.Add(CHRWFReqDesc)
                 .Columns.Add(CHRWFFunctionID)
@@ -444,15 +444,15 @@ Partial Public Class frmMain
     Private Function GetHRWFQueue() As String
         Dim success = False
         Dim errMsg = ""
-        Dim score As List(Of HrrqWaitingRequestsDto) = Nothing
-        Dim dw As New WebApiSyncCalls(Of HrrqWaitingRequestsDto)()
+        Dim waitingRequests As List(Of HrrqWaitingRequestsDto) = Nothing
+        Dim restCalls As New WebApiSyncCalls(Of HrrqWaitingRequestsDto)()
         ' CurrentUser must not be Nothing here; form load calls this only after GetCurrentUser has
         ' found a match.
-        success = dw.GetListOfRecords($"/HrrqAppRoute/{UserDiNo}/{getFullYear(UserYear)}/{CurrentUser.UserId}", score, errMsg)
+        success = restCalls.GetListOfRecords($"/HrrqAppRoute/{UserDiNo}/{getFullYear(UserYear)}/{CurrentUser.UserId}", waitingRequests, errMsg)
 
         If success Then
-            If score.Count > 0 Then
-                DisplayStatus($"{score.Count} record(s) found.")
+            If waitingRequests.Count > 0 Then
+                DisplayStatus($"{waitingRequests.Count} record(s) found.")
             Else
                 DisplayStatus($"No records found.")
             End If
@@ -464,23 +464,23 @@ Partial Public Class frmMain
         ' The early return then skips rebinding the filter lists and the column-visibility update.
         _dtHRWFQueue.Rows.Clear()
         ' The columns of the request data's fields are made afresh from the rows below.
-        Do While grdHRWFQueueResults.Columns.Count > CPOType
-            Dim strColumn As String = grdHRWFQueueResults.Columns(CPOType).DataPropertyName
-            grdHRWFQueueResults.Columns.RemoveAt(CPOType)
+        Do While grdHRWFQueueResults.Columns.Count > 22
+            Dim strColumn As String = grdHRWFQueueResults.Columns(22).DataPropertyName
+            grdHRWFQueueResults.Columns.RemoveAt(22)
             _dtHRWFQueue.Columns.Remove(strColumn)
         Loop
         'no rows returned
-        If score.Count = 0 Then
+        If waitingRequests.Count = 0 Then
             Return ""
         Else
 
-            For Each row In score
+            For Each row In waitingRequests
 
                 Dim newRow = _dtHRWFQueue.NewRow
                 newRow(CHRWFCheckBox) = False
-                newRow(CHRWFSe) = row.Sequence
-                newRow(CHRWFSr) = row.Series
-                newRow(CHRWFSf) = row.Suffix
+                newRow(CHRWFSeq) = row.Sequence
+                newRow(CHRWFSeries) = row.Series
+                newRow(CHRWFSuffix) = row.Suffix
                 newRow(CHRWFReqNo) = row.WfReqNo
                 newRow(CHRWFRefNode) = row.RequestReferredFlag
                 newRow(CHRWFEndofRoute) = row.EndOfRouteFlag
@@ -534,8 +534,8 @@ Partial Public Class frmMain
                 ' Single quotes are doubled because DataTable.Select parses the text as a filter
                 ' expression. Each distinct function, requester and queue is added once, next to
                 ' the existing "All" row.
-                Dim newFilterRow = _dtfunction.Select("Value = '" & Replace(row.FunctionId, "'", "''") & "'")
-                If newFilterRow.Length = 0 Then
+                Dim matchingRows = _dtfunction.Select("Value = '" & Replace(row.FunctionId, "'", "''") & "'")
+                If matchingRows.Length = 0 Then
                     Dim addRow = _dtfunction.NewRow
                     addRow("Desc") = row.FunctionId
                     addRow("Value") = row.FunctionId
@@ -544,16 +544,16 @@ Partial Public Class frmMain
                 End If
                 ' The requester filter list is built from the displayed value after the name
                 ' lookup, not from RequestUserId, so its values match what the grid shows.
-                newFilterRow = _dtrequestor.Select("Value = '" & Replace(newRow(CHRWFReqID).ToString, "'", "''") & "'")
-                If newFilterRow.Length = 0 Then
+                matchingRows = _dtrequestor.Select("Value = '" & Replace(newRow(CHRWFReqID).ToString, "'", "''") & "'")
+                If matchingRows.Length = 0 Then
                     Dim addRow = _dtrequestor.NewRow
                     addRow("Desc") = newRow(CHRWFReqID).ToString
                     addRow("Value") = newRow(CHRWFReqID).ToString
 
                     _dtrequestor.Rows.Add(addRow)
                 End If
-                newFilterRow = _dtqueue.Select("Value = '" & Replace(row.QueueName, "'", "''") & "'")
-                If newFilterRow.Length = 0 Then
+                matchingRows = _dtqueue.Select("Value = '" & Replace(row.QueueName, "'", "''") & "'")
+                If matchingRows.Length = 0 Then
                     Dim addRow = _dtqueue.NewRow
                     addRow("Desc") = row.QueueName
                     addRow("Value") = row.QueueName
@@ -573,20 +573,20 @@ Partial Public Class frmMain
                     Case ""
                         grdHRWFQueueResults.Columns(CHRWFExtraDataYesNo).Visible = True
                         grdHRWFQueueResults.Columns(CHRWFExtraData).Visible = False
-                        For i = CPOType To grdHRWFQueueResults.Columns.Count - 1
+                        For i = 22 To grdHRWFQueueResults.Columns.Count - 1
                             grdHRWFQueueResults.Columns(i).Visible = False
                         Next
                     Case "X"
                         grdHRWFQueueResults.Columns(CHRWFExtraData).Visible = True
                         grdHRWFQueueResults.Columns(CHRWFExtraDataYesNo).Visible = False
 
-                        For i = CPOType To grdHRWFQueueResults.Columns.Count - 1
+                        For i = 22 To grdHRWFQueueResults.Columns.Count - 1
                             grdHRWFQueueResults.Columns(i).Visible = False
                         Next
                     Case "C"
                         grdHRWFQueueResults.Columns(CHRWFExtraData).Visible = False
                         grdHRWFQueueResults.Columns(CHRWFExtraDataYesNo).Visible = False
-                        For i = CPOType To grdHRWFQueueResults.Columns.Count - 1
+                        For i = 22 To grdHRWFQueueResults.Columns.Count - 1
                             grdHRWFQueueResults.Columns(i).Visible = True
                         Next
 
@@ -706,7 +706,7 @@ Partial Public Class frmMain
                         Dim id As Integer = 0
                         Dim x As SetCorrectRow
                         For id = 0 To grdQueueResults.RowCount - 1
-                            grdQueueResults.SetCellValue(0, id, False)
+                            grdQueueResults.SetCellValue(CCheckbox, id, False)
                         Next
                         x = New SetCorrectRow(AddressOf SetCorrectRow_grdQueueResults)
                         grdQueueResults.BeginInvoke(x, grdQueueResults.HitTest(e.X, e.Y))

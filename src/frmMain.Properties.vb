@@ -62,7 +62,7 @@ Partial Public Class frmMain
     Public ReadOnly Property QueueSelectedReq() As String
         Get
             Try
-                Return grdQueueResults.Item(2, grdQueueResults.RowIndex).Value
+                Return grdQueueResults.Item(CReqNumber, grdQueueResults.RowIndex).Value
             Catch ex As Exception
                 Return ""
             End Try
@@ -135,7 +135,7 @@ Partial Public Class frmMain
     Public ReadOnly Property QueueSelectedSeriesHRWF() As String
         Get
             Try
-                Return grdHRWFQueueResults.Item(CHRWFSr, grdHRWFQueueResults.RowIndex).Value
+                Return grdHRWFQueueResults.Item(CHRWFSeries, grdHRWFQueueResults.RowIndex).Value
             Catch ex As Exception
                 Return ""
             End Try
@@ -153,7 +153,7 @@ Partial Public Class frmMain
     Public ReadOnly Property QueueSelectedSequenceHRWF() As String
         Get
             Try
-                Return grdHRWFQueueResults.Item(CHRWFSe, grdHRWFQueueResults.RowIndex).Value
+                Return grdHRWFQueueResults.Item(CHRWFSeq, grdHRWFQueueResults.RowIndex).Value
             Catch ex As Exception
                 Return ""
             End Try
@@ -163,7 +163,7 @@ Partial Public Class frmMain
     Public ReadOnly Property QueueSelectedSuffixHRWF() As String
         Get
             Try
-                Return grdHRWFQueueResults.Item(CHRWFSf, grdHRWFQueueResults.RowIndex).Value
+                Return grdHRWFQueueResults.Item(CHRWFSuffix, grdHRWFQueueResults.RowIndex).Value
             Catch ex As Exception
                 Return ""
             End Try
@@ -174,7 +174,7 @@ Partial Public Class frmMain
             Try
                 ' Positional index 3. It must stay in step with the layout of the purchase-order
                 ' grid, or another column's value is returned.
-                Return grdQueueResults.Item(3, grdQueueResults.RowIndex).Value
+                Return grdQueueResults.Item(CVendorName, grdQueueResults.RowIndex).Value
             Catch ex As Exception
                 Return ""
             End Try
@@ -186,7 +186,7 @@ Partial Public Class frmMain
             Try
                 ' Positional index 15, so it has the same dependence on column order as the other
                 ' purchase-order getters.
-                Return grdQueueResults.Item(15, grdQueueResults.RowIndex).Value
+                Return grdQueueResults.Item(CRoutingSeqSuf, grdQueueResults.RowIndex).Value
             Catch ex As Exception
                 Return ""
             End Try
@@ -199,7 +199,7 @@ Partial Public Class frmMain
                 ' PadRight(1) makes sure at least one character comes back. For example, ""
                 ' becomes " " and "Y" stays "Y". A Nothing cell throws on PadRight and yields ""
                 ' through the Catch.
-                Return CStr(grdQueueResults.Item(16, grdQueueResults.RowIndex).Value).PadRight(1, " "c)
+                Return CStr(grdQueueResults.Item(CReferredFlag, grdQueueResults.RowIndex).Value).PadRight(1, " "c)
             Catch ex As Exception
                 Return ""
             End Try

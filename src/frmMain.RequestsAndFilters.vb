@@ -27,24 +27,24 @@ Partial Public Class frmMain
             ' Makes string comparisons in this table's filters and sorts case-sensitive.
             dtPOType.CaseSensitive = True
             ' The blank first row gives the bound combo an empty choice that means no selection.
-            Dim drM_RQS_Funct As DataRow = dtPOType.NewRow
+            Dim drM_PO_Type As DataRow = dtPOType.NewRow
 
-            drM_RQS_Funct.Item("PotType") = ""
-            drM_RQS_Funct.Item("PotDesc") = ""
-            drM_RQS_Funct.Item("Description") = ""
-            dtPOType.Rows.Add(drM_RQS_Funct)
+            drM_PO_Type.Item("PotType") = ""
+            drM_PO_Type.Item("PotDesc") = ""
+            drM_PO_Type.Item("Description") = ""
+            dtPOType.Rows.Add(drM_PO_Type)
             If _POTypeDictionary IsNot Nothing Then
                 Dim minfo As New M_PO_TYPE
                 For Each minfo In _POTypeDictionary.Values
                     ' Only PO types for the user's district are listed.
                     If minfo.PotDist = TELTANORClass.UserDiNo Then
-                        drM_RQS_Funct = dtPOType.NewRow
-                        drM_RQS_Funct.Item("PotType") = minfo.PotType
-                        drM_RQS_Funct.Item("PotDesc") = minfo.PotDesc
+                        drM_PO_Type = dtPOType.NewRow
+                        drM_PO_Type.Item("PotType") = minfo.PotType
+                        drM_PO_Type.Item("PotDesc") = minfo.PotDesc
                         ' The display text is code and description. For example, "R" and "Regular"
                         ' give "R - Regular".
-                        drM_RQS_Funct.Item("Description") = minfo.PotType & " - " & minfo.PotDesc
-                        dtPOType.Rows.Add(drM_RQS_Funct)
+                        drM_PO_Type.Item("Description") = minfo.PotType & " - " & minfo.PotDesc
+                        dtPOType.Rows.Add(drM_PO_Type)
                     End If
                 Next
             End If
@@ -107,10 +107,10 @@ Partial Public Class frmMain
             Dim colHRRQRoutingHistoryDtos = listOfRecords
             If Not recordsReceived Then DisplayStatus(strError)
             If colHRRQRoutingHistoryDtos IsNot Nothing Then
-                For Each folderData As HRRQRoutingHistoryDto In colHRRQRoutingHistoryDtos
+                For Each historyEntry As HRRQRoutingHistoryDto In colHRRQRoutingHistoryDtos
                     ' Marks the row "Yes" as soon as any history entry has comments. This method
                     ' never writes "No", so a row keeps whatever value it already had.
-                    If folderData.HRRQRoutingHistComments.Count > 0 Then
+                    If historyEntry.HRRQRoutingHistComments.Count > 0 Then
                         Me.grdHRWFQueueResults(CHRWFAppNotes, i).Value = "Yes"
                     End If
                 Next
@@ -163,7 +163,7 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Returns True when the requisition has accounts, when the auto-assign flag in column 20 is
+    ''' Returns True when the requisition has accounts, when the can-approve flag in column 20 is
     ''' set, or when the first legend entry reads exactly "1 - Implied User" after trimming. In
     ''' every other case the user is told and False is returned.
     ''' </summary>
@@ -187,14 +187,14 @@ Partial Public Class frmMain
             Return True
 
         Else
-            Dim booPOAutoAssignFlag As Boolean = False
+            Dim booCanApproveWOAccts As Boolean = False
             Try
-                booPOAutoAssignFlag = _
-                  CBool(Me.grdQueueResults.GetCellValue(20, Me.grdQueueResults.RowIndex))
+                booCanApproveWOAccts = _
+                  CBool(Me.grdQueueResults.GetCellValue(CCanApproveWOAccts, Me.grdQueueResults.RowIndex))
             Catch ex As Exception
 
             End Try
-            If booPOAutoAssignFlag = True Then
+            If booCanApproveWOAccts = True Then
                 Return True
             End If
 
@@ -234,8 +234,8 @@ Partial Public Class frmMain
             ' 29-34 that PO number.
             strMessage = strMessage.PadRight(556, " "c)
             'Based on requisition number, fill string with data needed for processing.
-            Mid(strMessage, 1, CNotes) = CType(Me.grdQueueResults(15, Me.grdQueueResults.RowIndex).Value, String).PadRight(CNotes, " "c)
-            Mid(strMessage, CReqWithoutAccts, 1) = CType(Me.grdQueueResults(CPOAssignFlag, Me.grdQueueResults.RowIndex).Value, String).PadRight(1, " "c)
+            Mid(strMessage, 1, 18) = CType(Me.grdQueueResults(CRoutingSeqSuf, Me.grdQueueResults.RowIndex).Value, String).PadRight(18, " "c)
+            Mid(strMessage, 19, 1) = CType(Me.grdQueueResults(CPOAssignFlag, Me.grdQueueResults.RowIndex).Value, String).PadRight(1, " "c)
 
             If _booPONumEntered = True Then
                 Mid(strMessage, 28, 1) = "Y"
@@ -281,9 +281,8 @@ Partial Public Class frmMain
             .TaskInfo = New ServerTaskInfo("GLD", "GLPXCM", _
                                            "GENERAL")
             'Create CommandInfo object
-            Dim g As New ServerCommandInfo(_SearchSocket.TaskInfo, _
+            .CommandInfo = New ServerCommandInfo(_SearchSocket.TaskInfo, _
                                            "03", "06", "00", "N", strMessage)
-            .CommandInfo = g
 
             'Send the command to the server
             .SendCommand(.TaskInfo, .CommandInfo)
@@ -314,8 +313,8 @@ Partial Public Class frmMain
             ' 35-36.
             strMessage = strMessage.PadRight(556, " "c)
             'Based on requisition number, fill string with data needed for processing.
-            Mid(strMessage, 1, CNotes) = CType(QueueSelectedSeqSuf, String).PadRight(CNotes, " "c)
-            Mid(strMessage, CReqWithoutAccts, 1) = CType(QueueReqReferredFlag, String).PadRight(1, " "c)
+            Mid(strMessage, 1, 18) = QueueSelectedSeqSuf.PadRight(18, " "c)
+            Mid(strMessage, 19, 1) = QueueReqReferredFlag.PadRight(1, " "c)
 
             If _booPONumEntered = True Then
                 Mid(strMessage, 28, 1) = "Y"
@@ -355,9 +354,8 @@ Partial Public Class frmMain
             .TaskInfo = New ServerTaskInfo("GLD", "GLPXCM", _
                                            "GENERAL")
             'Create CommandInfo object
-            Dim g As New ServerCommandInfo(_SearchSocket.TaskInfo, _
+            .CommandInfo = New ServerCommandInfo(_SearchSocket.TaskInfo, _
                                            "03", "13", "00", "N", strMessage)
-            .CommandInfo = g
 
             'Send the command to the server
             .SendCommand(.TaskInfo, .CommandInfo)
@@ -400,26 +398,26 @@ Partial Public Class frmMain
     Private Sub qcmbMode_SelectedValueChanged(sender As Object, e As EventArgs) Handles qcmbMode.SelectedValueChanged
         Try
             ' An empty mode shows the Yes/No extra-data column, "X" shows the full extra data, and
-            ' "C" hides both and shows every column from CPOType on. Any other value leaves the
+            ' "C" hides both and shows every column from index 22 on. Any other value leaves the
             ' columns as they are.
             Dim strMode As String = qcmbMode.SelectedValue.ToString()
             Select Case strMode
                 Case String.Empty
                     grdHRWFQueueResults.Columns.Item(CHRWFExtraDataYesNo).Visible = True
                     grdHRWFQueueResults.Columns.Item(CHRWFExtraData).Visible = False
-                    For i As Integer = CPOType To grdHRWFQueueResults.Columns.Count - 1
+                    For i As Integer = 22 To grdHRWFQueueResults.Columns.Count - 1
                         grdHRWFQueueResults.Columns.Item(i).Visible = False
                     Next
                 Case "X"
                     grdHRWFQueueResults.Columns.Item(CHRWFExtraData).Visible = True
                     grdHRWFQueueResults.Columns.Item(CHRWFExtraDataYesNo).Visible = False
-                    For i As Integer = CPOType To grdHRWFQueueResults.Columns.Count - 1
+                    For i As Integer = 22 To grdHRWFQueueResults.Columns.Count - 1
                         grdHRWFQueueResults.Columns.Item(i).Visible = False
                     Next
                 Case "C"
                     grdHRWFQueueResults.Columns.Item(CHRWFExtraData).Visible = False
                     grdHRWFQueueResults.Columns.Item(CHRWFExtraDataYesNo).Visible = False
-                    For i As Integer = CPOType To grdHRWFQueueResults.Columns.Count - 1
+                    For i As Integer = 22 To grdHRWFQueueResults.Columns.Count - 1
                         grdHRWFQueueResults.Columns.Item(i).Visible = True
                     Next
             End Select

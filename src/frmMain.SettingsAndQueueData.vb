@@ -138,7 +138,7 @@ Partial Public Class frmMain
     Try
 
       ' 22-character request with the district in positions 1-2 and spaces after.
-      stmpPOReq = stmpPOReq.PadRight(CPOType, " "c)
+      stmpPOReq = stmpPOReq.PadRight(22, " "c)
       Mid$(stmpPOReq, 1, 2) = TELTANORClass.UserDiNo
 
     Catch ex As System.Exception
@@ -264,8 +264,8 @@ Partial Public Class frmMain
       Mid$(stmpPOReq, 3, 2) = _QueueCurrentYear
       ' The queue name is padded to 12 characters, e.g. "ABC" becomes "ABC" plus nine spaces. Mid$
       ' cuts a longer name to 12.
-      If strSuperuserQueue.Trim() <> "" Then Mid$(stmpPOReq, 21, CRQNotePresent) = _
-      strSuperuserQueue.PadRight(CRQNotePresent, " "c)
+      If strSuperuserQueue.Trim() <> "" Then Mid$(stmpPOReq, 21, 12) = _
+      strSuperuserQueue.PadRight(12, " "c)
     Catch ex As System.Exception
     End Try
 
@@ -325,8 +325,8 @@ Partial Public Class frmMain
       If Not IsNumeric(stmpPOReq.Substring(2, 2)) Then
         Mid$(stmpPOReq, 3, 2) = TELTANORClass.UserYear
       End If
-      If strSuperuserQueue.Trim() <> "" Then Mid$(stmpPOReq, 21, CRQNotePresent) = _
-      strSuperuserQueue.PadRight(CRQNotePresent, " "c)
+      If strSuperuserQueue.Trim() <> "" Then Mid$(stmpPOReq, 21, 12) = _
+      strSuperuserQueue.PadRight(12, " "c)
 
     Catch ex As System.Exception
     End Try
@@ -388,12 +388,12 @@ Partial Public Class frmMain
       ' FY
       Mid$(stmpPOReq, 3, 4) = _QueueCurrentYear
       ' Req Num
-      Mid$(stmpPOReq, 5, CPOAssignFlag) = QueueSelectedReq.Trim().PadLeft(CPOAssignFlag, "0"c)
+      Mid$(stmpPOReq, 5, 10) = QueueSelectedReq.Trim().PadLeft(10, "0"c)
       ' Req AC
-      Mid$(stmpPOReq, 15, CPOAssignFlag) = ""
+      Mid$(stmpPOReq, 15, 10) = ""
 
       _LastPOQuickViewPONum = ""
-      _LastPOQuickViewReqNum = QueueSelectedReq.Trim().PadLeft(CPOAssignFlag, "0"c)
+      _LastPOQuickViewReqNum = QueueSelectedReq.Trim().PadLeft(10, "0"c)
     Catch e As Exception
       'do nothing
     End Try

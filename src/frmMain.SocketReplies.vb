@@ -49,25 +49,21 @@ Partial Public Class frmMain
                                         ReDim Preserve _QueueResults(_intRecordCount)
                                         _QueueResults(_intRecordCount).ReqNumber = Mid(strInfo, lngA, 6)
                                         _QueueResults(_intRecordCount).ReqDescription = Mid(strInfo, lngA + 6, 30)
-                                        ' The flag constants are used here only as field widths:
-                                        ' CPOAssignFlag is 10, CRQNotePresent is 12 and CNotes is
-                                        ' 18. Changing a constant's value moves every field that
-                                        ' uses it as a width.
-                                        _QueueResults(_intRecordCount).DateAdded = Mid(strInfo, lngA + 36, CPOAssignFlag)
+                                        _QueueResults(_intRecordCount).DateAdded = Mid(strInfo, lngA + 36, 10)
                                         _QueueResults(_intRecordCount).Series = Mid(strInfo, lngA + 46, 2)
-                                        _QueueResults(_intRecordCount).QueueKey = Mid(strInfo, lngA + 48, CRQNotePresent)
+                                        _QueueResults(_intRecordCount).QueueKey = Mid(strInfo, lngA + 48, 12)
                                         _QueueResults(_intRecordCount).QueueSeqNo = Mid(strInfo, lngA + 60, 2)
-                                        _QueueResults(_intRecordCount).RoutingSeqSuf = Mid(strInfo, lngA + 62, CNotes)
+                                        _QueueResults(_intRecordCount).RoutingSeqSuf = Mid(strInfo, lngA + 62, 18)
                                         _QueueResults(_intRecordCount).ReferredFlag = Mid(strInfo, lngA + 80, 1)
                                         _QueueResults(_intRecordCount).VendorName = Mid(strInfo, lngA + 81, 30)
                                         _QueueResults(_intRecordCount).Amount = Mid(strInfo, lngA + 111, 14)
                                         _QueueResults(_intRecordCount).SubmittedUser = Mid(strInfo, lngA + 125, 8)
-                                        _QueueResults(_intRecordCount).SubmittedGroup = Mid(strInfo, lngA + 133, CRQNotePresent)
+                                        _QueueResults(_intRecordCount).SubmittedGroup = Mid(strInfo, lngA + 133, 12)
                                         _QueueResults(_intRecordCount).NotesPresent = Mid(strInfo, lngA + 145, 1)
                                         _QueueResults(_intRecordCount).POAssignFlag = Mid(strInfo, lngA + 146, 1)
-                                        _QueueResults(_intRecordCount).DeliveryDate = Mid(strInfo, lngA + 147, CPOAssignFlag)
+                                        _QueueResults(_intRecordCount).DeliveryDate = Mid(strInfo, lngA + 147, 10)
                                         _QueueResults(_intRecordCount).SiteCode = Mid(strInfo, lngA + 157, 4)
-                                        _QueueResults(_intRecordCount).Commodity = Mid(strInfo, lngA + 161, CRQNotePresent)
+                                        _QueueResults(_intRecordCount).Commodity = Mid(strInfo, lngA + 161, 12)
                                         ' Only an exact "Y" sets these booleans. A blank,
                                         ' lower-case or any other character reads as False.
                                         If Mid(strInfo, lngA + 173, 1) = "Y" Then _QueueResults(_intRecordCount).ReferedBackMode = True Else _QueueResults(_intRecordCount).ReferedBackMode = False
@@ -76,7 +72,7 @@ Partial Public Class frmMain
                                         ' This flag is set by an "A" in the record, not a "Y".
                                         If Mid(strInfo, lngA + 176, 1) = "A" Then _QueueResults(_intRecordCount).ReqWithoutAccts = True Else _QueueResults(_intRecordCount).ReqWithoutAccts = False
                                         If Mid(strInfo, lngA + 177, 1) = "Y" Then _QueueResults(_intRecordCount).CanApproveWOAccts = True Else _QueueResults(_intRecordCount).CanApproveWOAccts = False
-                                        _QueueResults(_intRecordCount).RQARDate = Mid(strInfo, lngA + 178, CPOAssignFlag)
+                                        _QueueResults(_intRecordCount).RQARDate = Mid(strInfo, lngA + 178, 10)
                                         _QueueResults(_intRecordCount).POType = Mid(strInfo, lngA + 188, 2)
 
                                         ' Each queue record is 273 characters wide. The fields
@@ -118,7 +114,7 @@ Partial Public Class frmMain
                                         _QueueLegend(_intRecordCount).Name = Mid(strInfo, lngA + 2, 30)
                                         _QueueLegend(_intRecordCount).Owner = Mid(strInfo, lngA + 32, 16)
                                         _QueueLegend(_intRecordCount).AbsentFlag = Mid(strInfo, lngA + 48, 1)
-                                        _QueueLegend(_intRecordCount).DateAbsentsEnds = Mid(strInfo, lngA + 49, CPOAssignFlag)
+                                        _QueueLegend(_intRecordCount).DateAbsentsEnds = Mid(strInfo, lngA + 49, 10)
                                         ' Legend records are 109 characters wide. Only the first
                                         ' 59 are read.
                                         lngA += 109
@@ -233,11 +229,11 @@ Partial Public Class frmMain
                                     ' Position 3 of the settings string is not read. Any value in
                                     ' position 4 other than "D" or "N" falls back to "Y".
                                     If Mid(strInfo, 4, 1) = "D" Then
-                                        booChangeLogDisplay = "D"
+                                        strChangeLogDisplay = "D"
                                     ElseIf Mid(strInfo, 4, 1) = "N" Then
-                                        booChangeLogDisplay = "N"
+                                        strChangeLogDisplay = "N"
                                     Else
-                                        booChangeLogDisplay = "Y"
+                                        strChangeLogDisplay = "Y"
                                     End If
                                 End If
                             Case "03"
@@ -267,21 +263,21 @@ Partial Public Class frmMain
                                 _booPOQuickViewHasData = True
                                 If lngNumber_of_Records <= 0 Then
                                 Else
-                                    Dim lngTemps As Integer = 0
-                                    Dim lngTempm As Integer = 1
+                                    Dim lngRecordNo As Integer = 0
+                                    Dim lngRecordStart As Integer = 1
                                     ' Text starts 20 characters into each 120-character entry, so
                                     ' positions 11 to 20 of the entry are skipped. The arrays were
                                     ' reset to one empty element at status 01, and _RecordPointer
                                     ' starts at -1 so the first entry overwrites index 0.
-                                    For lngTemps = 1 To lngNumber_of_Records
+                                    For lngRecordNo = 1 To lngNumber_of_Records
                                         _RecordPointer += 1
                                         ReDim Preserve _POQuickViewText(_RecordPointer)
-                                        _POQuickViewText(_RecordPointer).Type = Mid(strInfo, lngTempm, 2)
-                                        _POQuickViewText(_RecordPointer).SubType = Mid(strInfo, lngTempm + 2, 2)
-                                        _POQuickViewText(_RecordPointer).LineNumber = Mid(strInfo, lngTempm + 4, 4)
-                                        _POQuickViewText(_RecordPointer).SpecialSubType = Mid(strInfo, lngTempm + 8, 2)
-                                        _POQuickViewText(_RecordPointer).Text = Mid(strInfo, lngTempm + 10 + 10, 100)
-                                        lngTempm = lngTempm + 120
+                                        _POQuickViewText(_RecordPointer).Type = Mid(strInfo, lngRecordStart, 2)
+                                        _POQuickViewText(_RecordPointer).SubType = Mid(strInfo, lngRecordStart + 2, 2)
+                                        _POQuickViewText(_RecordPointer).LineNumber = Mid(strInfo, lngRecordStart + 4, 4)
+                                        _POQuickViewText(_RecordPointer).SpecialSubType = Mid(strInfo, lngRecordStart + 8, 2)
+                                        _POQuickViewText(_RecordPointer).Text = Mid(strInfo, lngRecordStart + 10 + 10, 100)
+                                        lngRecordStart = lngRecordStart + 120
                                     Next
                                 End If
                             Case "03"
@@ -418,13 +414,13 @@ Partial Public Class frmMain
         bgrMasterFiles.CancelAsync()
     End Sub
 
-    Private Sub bgrLongProcess_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles bgrMasterFiles.ProgressChanged
+    Private Sub bgrMasterFiles_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles bgrMasterFiles.ProgressChanged
     End Sub
 
-    Private Sub bgrLongProcess_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgrMasterFiles.RunWorkerCompleted
+    Private Sub bgrMasterFiles_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgrMasterFiles.RunWorkerCompleted
     End Sub
 
-    Private Sub bgrLongProcess_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgrMasterFiles.DoWork
+    Private Sub bgrMasterFiles_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgrMasterFiles.DoWork
         ' Master files are fetched only once per session and only for users with queue management.
         ' _XDSBusy is held from the request until the callback reports completion, so no other
         ' master-file request runs meanwhile.
@@ -495,7 +491,7 @@ Partial Public Class frmMain
 
 
         End If
-        ' This flag must be set last. It releases the wait in bgrLongProcess_DoWork, which then
+        ' This flag must be set last. It releases the wait in bgrMasterFiles_DoWork, which then
         ' reads the dictionaries.
         _BackgroundMFReceived = True
     End Sub

@@ -173,9 +173,9 @@ Partial Public Class frmMain
     ''' spellings.
     ''' </summary>
     Private Const CHRWFCheckBox As String = "Checkbox"
-    Private Const CHRWFSe As String = "Seq"
-    Private Const CHRWFSr As String = "Series"
-    Private Const CHRWFSf As String = "Suffix"
+    Private Const CHRWFSeq As String = "Seq"
+    Private Const CHRWFSeries As String = "Series"
+    Private Const CHRWFSuffix As String = "Suffix"
     Private Const CHRWFReqNo As String = "ReqNo"
     Private Const CHRWFReqDesc As String = "ReqDesc"
     Private Const CHRWFFunctionID As String = "FunctionID"

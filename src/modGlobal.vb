@@ -84,7 +84,7 @@ Public Module modGlobal
     Public _ReqApprovalComments As String = ""
     Public booRoutingEnabled As Boolean = False
     Public booRoutingSuperuser As Boolean = False
-    Public booChangeLogDisplay As String = ""
+    Public strChangeLogDisplay As String = ""
     Public _POTypeDictionary As New Dictionary(Of String, Object)
     Public _BuyerCodeDictionary As New Dictionary(Of String, Object)
     Public _dtM_PO_Type As New DataTable
