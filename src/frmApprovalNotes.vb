@@ -10,9 +10,9 @@ Public Class frmApprovalNotes
     Private _strKey As String
     Private _strReqNo As String
 
-    Public Sub New(note As String, reqNo As String)
+    Public Sub New(routingKey As String, reqNo As String)
         InitializeComponent()
-        _strKey = note
+        _strKey = routingKey
         _strReqNo = reqNo
     End Sub
 

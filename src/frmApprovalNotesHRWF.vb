@@ -7,7 +7,7 @@ Imports TELTANORSystem.TELTANORNetBase
 Public Class frmApprovalNotesHRWF
     Dim _Mode As TELTANOREnumerations.DATA_FORM_MODE
     Dim _HatchColor As System.Drawing.Color
-    Dim _tslEmployee As System.Windows.Forms.ToolStripStatusLabel
+    Dim _tslMessage As System.Windows.Forms.ToolStripStatusLabel
 
     Dim _intRecordCount As Integer = 0
     Dim _SSManager As TELTANORStatusStripManager
@@ -110,8 +110,8 @@ Public Class frmApprovalNotesHRWF
         _SSManager = New TELTANORStatusStripManager(Me)
         _SSManager.SetUpStatusStrips(True, True, True, False, False, True, True, True, True, TELTANOREnumerations.TELTANORStatusStripMode.TELTANORModule, TELTANOREnumerations.DATA_FORM_MODE.NO_RECORD)
 
-        _tslEmployee = _SSManager.MessagePanel
-        AddHandler _tslEmployee.Paint, AddressOf PaintMessagePanel
+        _tslMessage = _SSManager.MessagePanel
+        AddHandler _tslMessage.Paint, AddressOf PaintMessagePanel
 
         ' Among the top-docked strips, the control in front docks last, so ssStatus sits below the
         ' menu and tool strip.
@@ -128,20 +128,19 @@ Public Class frmApprovalNotesHRWF
         ' have a frmMain owner.
         Dim statusText As String = "Requisition: " + CType(Owner, frmMain).QueueSelectedHRWF
 
-        With _tslEmployee
+        With _tslMessage
             e.Graphics.FillRectangle(backBrush, .ContentRectangle)
 
-            Dim stringSize As SizeF = e.Graphics.MeasureString(statusText, _tslEmployee.Font)
+            Dim stringSize As SizeF = e.Graphics.MeasureString(statusText, _tslMessage.Font)
             Dim leftMargin As Single = 5
             ' This centres the text vertically. For example, a 17-pixel panel and 13-pixel text
             ' give a top offset of 2.
-            e.Graphics.DrawString(statusText, _tslEmployee.Font, foreBrush, leftMargin, (.ContentRectangle.Height - stringSize.Height) / 2)
+            e.Graphics.DrawString(statusText, _tslMessage.Font, foreBrush, leftMargin, (.ContentRectangle.Height - stringSize.Height) / 2)
         End With
         backBrush.Dispose()
         foreBrush.Dispose()
 
-        Dim caption = "Approval Notes"
-        Me.Text = caption
+        Me.Text = "Approval Notes"
 
     End Sub
     Private Sub SetFormMode(ByVal formMode As TELTANOREnumerations.DATA_FORM_MODE)

@@ -110,10 +110,7 @@ Public Class frmEnterMultiplePositions
     Private Sub grdMain_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles grdMain.EditingControlShowing
 
         Try
-            Dim col As Integer
-            col = grdMain.GetCurrentColumn
-
-            If col = CPosition Then
+            If grdMain.GetCurrentColumn = CPosition Then
                 ' If the editor is not this type, the member calls fail and the Catch below
                 ' ignores them.
                 With TryCast(e.Control, TELTANORTextBoxEditingControl)

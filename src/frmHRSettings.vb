@@ -5,11 +5,11 @@ Imports TELTANORSystem.TELTANORNetBase
 Public Class frmHRSettings
     Dim _dtDataDisplay As New DataTable("_dtDataDisplay")
 
-    Private Sub frmEmployeeSettings_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub frmHRSettings_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
 
     End Sub
 
-    Private Sub frmEmployeeSettings_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmHRSettings_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = TELTANORSystem.TELTANORNetBase.TELTANORGlobal.GetTELTANORIcon("icoQSSPERSONNEL24")
 
         ' The combo must be bound before InitializeData runs, or the stored display code has no
@@ -145,7 +145,7 @@ Public Class frmHRSettings
         End If
     End Sub
 
-    Private Sub frmEmployeeSettings_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub frmHRSettings_Shown(sender As Object, e As EventArgs) Handles Me.Shown
 
     End Sub
 End Class

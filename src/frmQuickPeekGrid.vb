@@ -37,13 +37,13 @@ Public Class frmQuickPeekGrid
 
     End Sub
 
-    Private Sub frmQuickPeeksGridView_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmQuickPeekGrid_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' This key must match the one used in Load, so each type keeps its own grid layout.
         SaveCustomSettings.SaveGridSettings(Me.grdQuickPeek, True, False, False, "grdQuickPeek" + _strType)
         SaveCustomSettings.SaveFormSettings(Me, "")
     End Sub
 
-    Private Sub frmQuickPeeksGridView_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmQuickPeekGrid_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         SeupToolbar()
         SetUpMenuIcons()
         SaveCustomSettings.LoadGridSettings(Me.grdQuickPeek, True, False, False, "grdQuickPeek" + _strType)

@@ -88,13 +88,13 @@ Public Class frmReRouteHR
 
         Me.Enabled = False
         DisplayStatus("Saving...")
-        Dim content As String = ""
+        Dim errMsg As String = ""
         Dim result As HRRQReferralUpdateDto = Nothing
         Dim booSuccess As Boolean = New WebApiSyncCalls(Of HRRQReferralUpdateDto)().UpDateSingleRecord(Of HRRQReferralUpdateRequestDto)(
-            String.Format("/HrrqAppRoute/Reroute/{0}/{1}", TELTANORClass.UserDiNo, getFullYear(Main.QueueSelectedHRWFYear)), result, content, dto)
+            String.Format("/HrrqAppRoute/Reroute/{0}/{1}", TELTANORClass.UserDiNo, getFullYear(Main.QueueSelectedHRWFYear)), result, errMsg, dto)
         Me.Enabled = True
         If Not booSuccess Then
-            DisplayStatus(content)
+            DisplayStatus(errMsg)
             Exit Sub
         End If
 

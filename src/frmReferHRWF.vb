@@ -16,7 +16,7 @@ Public Class frmReferHRWF
     Private Shared _SearchSocket As TELTANORSocketProxy     'Socket
     Private _intRecordCount As Integer = 0
     Private _SSManager As TELTANORStatusStripManager
-    Private _tslEmployee As ToolStripStatusLabel
+    Private _tslMessage As ToolStripStatusLabel
     Private _strCommentArray() As String = Nothing
     Private _BlankLines As Integer = 0
     Private _HoldtxtComments As String = Nothing
@@ -36,13 +36,13 @@ Public Class frmReferHRWF
 
     'Events
     'Form
-    Private Sub frmRefer_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmReferHRWF_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         SaveSettings()
 
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmReferHRWF_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         TELTANORGlobal.CloseProgress()
 
@@ -62,7 +62,7 @@ Public Class frmReferHRWF
     ''' <summary>
     ''' Columns must exist before GetHRWFRequisition adds rows, so the grid is formatted first.
     ''' </summary>
-    Private Sub frmRefer_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub frmReferHRWF_Shown(sender As Object, e As EventArgs) Handles Me.Shown
 
 
         FormatMainGrid()
@@ -563,9 +563,9 @@ Public Class frmReferHRWF
         _SSManager.SetUpStatusStrips(True, True, True, False, False, True,
             True, True, True, TELTANOREnumerations.TELTANORStatusStripMode.EntryMode, TELTANOREnumerations.DATA_FORM_MODE.Browse_Mode)
 
-        _tslEmployee = _SSManager.MessagePanel
+        _tslMessage = _SSManager.MessagePanel
 
-        AddHandler _tslEmployee.Paint, AddressOf PaintMessagePanel
+        AddHandler _tslMessage.Paint, AddressOf PaintMessagePanel
 
         ssStatus.BringToFront()
 
@@ -586,22 +586,18 @@ Public Class frmReferHRWF
         Dim toolStripForeColorBrush As New SolidBrush(toolStripForeColor)
 
         'Draw Background    
-        e.Graphics.FillRectangle(toolStripBackColorBrush, _tslEmployee.ContentRectangle)
+        e.Graphics.FillRectangle(toolStripBackColorBrush, _tslMessage.ContentRectangle)
 
         Dim message As String = "Requisition: " + CType(Owner, frmMain).QueueSelectedHRWF
 
-        Dim size As SizeF = e.Graphics.MeasureString(message, _tslEmployee.Font)
+        Dim size As SizeF = e.Graphics.MeasureString(message, _tslMessage.Font)
         Dim x As Single = 5
-        e.Graphics.DrawString(message, _tslEmployee.Font, toolStripForeColorBrush, x, (_tslEmployee.ContentRectangle.Height - size.Height) / 2)
+        e.Graphics.DrawString(message, _tslMessage.Font, toolStripForeColorBrush, x, (_tslMessage.ContentRectangle.Height - size.Height) / 2)
         toolStripBackColorBrush.Dispose()
         toolStripForeColorBrush.Dispose()
         x = x + size.Width + 5
 
-        Dim windowtext As String
-
-        windowtext = "Refer Requisition"
-
-        Me.Text = windowtext
+        Me.Text = "Refer Requisition"
 
     End Sub
 

@@ -3,7 +3,7 @@ Imports TELTANORSystem.ConstantsAndStructures.TELTANORDataStructures
 
 ''' <summary>
 ''' One request of the requisition socket protocol for the project's own forms, sent and awaited the
-''' way frmMain's request functions do it (frmMain.9): wait for _IsProcessing, register on GLSCB,
+''' way frmMain's request functions do it (frmMain.SettingsAndQueueData): wait for _IsProcessing, register on GLSCB,
 ''' send through GLSocketProxy, pump DoEvents until the reply ends with 03 or 04.
 ''' </summary>
 Module modSocketCalls
